@@ -1,0 +1,66 @@
+Option Explicit On 
+
+Namespace SolmeRex
+Public Class BRAMEREXTextBox
+    Inherits System.Windows.Forms.TextBox
+
+    Private m_Numeric As Boolean
+
+    Public Sub New()
+        MyBase.New()
+
+        Font = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+        With Me
+            .Location = New Point(17, 17)
+        End With
+        Me.Name = "TextBox1"
+        With Me
+            .Size = New Size(192, 20)
+        End With
+        Text = ""
+    End Sub
+
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Public Property Numeric() As Boolean
+        Get
+            Numeric = m_Numeric
+        End Get
+        Set(ByVal Value As Boolean)
+            m_Numeric = Value
+            ' Setting either value replaces the current contents with "0".
+            Me.Text = "0"
+        End Set
+    End Property
+
+    Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Select Case m_Numeric
+            Case True
+                Dim KeyAscii As Integer = Asc(e.KeyChar)
+                Select Case KeyAscii
+                    Case 48 To 57 ' Numbers
+                    ' "-" passes only while the box is empty. The And yields 45 when empty and 0
+                    ' otherwise, so a later "-" falls to Case Else.
+                    Case 45 And Me.TextLength < 1 ' Negative
+                        ' Is OK!
+                    Case Keys.Back
+                        ' Deleting the last remaining character leaves "0" instead of an empty
+                        ' box.
+                        If Me.TextLength = 1 Then
+                            Me.Text = "0"
+                        End If
+                    Case Keys.Enter, Keys.Clear
+                        ' Is OK!
+                    Case Else
+                        ' Every other key is swallowed in numeric mode, including ".", so only
+                        ' whole numbers can be typed.
+                        e.Handled = True
+                End Select
+            Case False
+                ' Do nothing!
+        End Select
+    End Sub
+End Class
+End Namespace
