@@ -1,4 +1,4 @@
-Partial Class BRAMEREXPopup
+Partial Class PPZPopup
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -27,7 +27,7 @@ Partial Class BRAMEREXPopup
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(BRAMEREXPopup))
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(PPZPopup))
         Me.pbTopLeft = New System.Windows.Forms.PictureBox
         Me.pbTop = New System.Windows.Forms.PictureBox
         Me.pbTopRight = New System.Windows.Forms.PictureBox

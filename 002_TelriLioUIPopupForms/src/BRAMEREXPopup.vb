@@ -2,7 +2,7 @@
 ''' Borderless popup skinned by eight picture boxes: four fixed-size corners and four edges
 ''' stretched between them.
 ''' </summary>
-Public Class BRAMEREXPopup
+Public Class PPZPopup
 
     Public Sub New()
         MyBase.New()
@@ -133,6 +133,6 @@ Public Class BRAMEREXPopup
 
     Private Sub BRAMEREXPopup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' With SetShowHelp on the form, F1 opens this help file.
-        HelpProvider1.HelpNamespace = BRAMEREXApplication.HelpFile
+        HelpProvider1.HelpNamespace = PPZApplication.HelpFile
     End Sub
 End Class

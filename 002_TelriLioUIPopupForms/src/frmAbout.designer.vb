@@ -53,7 +53,7 @@ Partial Class frmAbout
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(184, 312)
         Me.btnOK.Name = "btnOK"

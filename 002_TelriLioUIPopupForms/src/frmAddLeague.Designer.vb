@@ -90,7 +90,7 @@ Partial Class frmAddLeague
         '
         'btnAdd
         '
-        Me.btnAdd.ButtonSize = SolmeRex.PPZButton.ButtonType.POPUP
+        Me.btnAdd.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnAdd.Caption = "ADD"
         Me.btnAdd.Location = New System.Drawing.Point(159, 136)
         Me.btnAdd.Name = "btnAdd"
@@ -99,7 +99,7 @@ Partial Class frmAddLeague
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.POPUP
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(287, 136)
         Me.btnCancel.Name = "btnCancel"

@@ -34,7 +34,7 @@ Partial Class frmException
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.POPUP
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(232, 280)
         Me.btnOK.Name = "btnOK"
@@ -63,7 +63,7 @@ Partial Class frmException
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.POPUP
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "Cancel"
         Me.btnCancel.Location = New System.Drawing.Point(368, 280)
         Me.btnCancel.Name = "btnCancel"

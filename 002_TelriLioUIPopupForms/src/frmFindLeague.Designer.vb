@@ -34,7 +34,7 @@ Partial Class frmFindLeague
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(195, 280)
         Me.btnOK.Name = "btnOK"
@@ -43,7 +43,7 @@ Partial Class frmFindLeague
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(195, 304)
         Me.btnCancel.Name = "btnCancel"

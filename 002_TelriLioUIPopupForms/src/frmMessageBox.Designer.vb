@@ -32,7 +32,7 @@ Partial Class frmMessageBox
         '
         'btnClose
         '
-        Me.btnClose.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnClose.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnClose.Caption = "CLOSE"
         Me.btnClose.Location = New System.Drawing.Point(259, 210)
         Me.btnClose.Name = "btnClose"
@@ -41,7 +41,7 @@ Partial Class frmMessageBox
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(143, 210)
         Me.btnOK.Name = "btnOK"
@@ -50,7 +50,7 @@ Partial Class frmMessageBox
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(375, 210)
         Me.btnCancel.Name = "btnCancel"

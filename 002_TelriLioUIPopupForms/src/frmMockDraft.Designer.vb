@@ -15,7 +15,7 @@ Partial Class frmMockDraft
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Size1
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(459, 456)
         Me.btnCancel.Name = "btnCancel"
@@ -24,7 +24,7 @@ Partial Class frmMockDraft
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Size1
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(315, 456)
         Me.btnOK.Name = "btnOK"

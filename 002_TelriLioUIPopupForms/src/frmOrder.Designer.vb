@@ -45,7 +45,7 @@ Partial Friend Class frmOrder
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Normal
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(303, 440)
         Me.btnOK.Name = "btnOK"
@@ -54,7 +54,7 @@ Partial Friend Class frmOrder
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Normal
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(463, 440)
         Me.btnCancel.Name = "btnCancel"
@@ -63,7 +63,7 @@ Partial Friend Class frmOrder
         '
         'btnRandom
         '
-        Me.btnRandom.ButtonSize = SolmeRex.PPZButton.ButtonType.Normal
+        Me.btnRandom.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnRandom.Caption = "RANDOMIZE"
         Me.btnRandom.Location = New System.Drawing.Point(616, 408)
         Me.btnRandom.Name = "btnRandom"
@@ -72,7 +72,7 @@ Partial Friend Class frmOrder
         '
         'udDown
         '
-        Me.udDown.ArrowDirection = SolmeRex.PPZArrow.ArrowDir.Down
+        Me.udDown.ArrowDirection = SolmeRex.PPZArrow.ArrowDir.ArrowDown
         Me.udDown.Location = New System.Drawing.Point(800, 216)
         Me.udDown.Name = "udDown"
         Me.udDown.Size = New System.Drawing.Size(32, 34)
@@ -80,7 +80,7 @@ Partial Friend Class frmOrder
         '
         'udUp
         '
-        Me.udUp.ArrowDirection = SolmeRex.PPZArrow.ArrowDir.Up
+        Me.udUp.ArrowDirection = SolmeRex.PPZArrow.ArrowDir.ArrowUp
         Me.udUp.Location = New System.Drawing.Point(800, 176)
         Me.udUp.Name = "udUp"
         Me.udUp.Size = New System.Drawing.Size(32, 34)

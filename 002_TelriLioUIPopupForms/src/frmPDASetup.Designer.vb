@@ -94,7 +94,7 @@ Partial Class frmPDASetup
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(263, 472)
         Me.btnOK.Name = "btnOK"
@@ -127,7 +127,7 @@ Partial Class frmPDASetup
         '
         'btnDesktop
         '
-        Me.btnDesktop.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnDesktop.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnDesktop.Caption = "INSTALL TO DESKTOP"
         Me.btnDesktop.Location = New System.Drawing.Point(252, 120)
         Me.btnDesktop.Name = "btnDesktop"
@@ -136,7 +136,7 @@ Partial Class frmPDASetup
         '
         'btnHandheld
         '
-        Me.btnHandheld.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnHandheld.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnHandheld.Caption = "INSTALL TO HANDHELD"
         Me.btnHandheld.Location = New System.Drawing.Point(20, 120)
         Me.btnHandheld.Name = "btnHandheld"

@@ -56,7 +56,7 @@ Partial Class frmPrepDraft
     '
     'btnCancel
     '
-    Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+    Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
     Me.btnCancel.Caption = "CANCEL"
     Me.btnCancel.Location = New System.Drawing.Point(259, 216)
     Me.btnCancel.Name = "btnCancel"

@@ -50,7 +50,7 @@ Partial Class frmRankOrder
         Me.tsTeam.Size = New System.Drawing.Size(100, 168)
         Me.tsTeam.TabIndex = 26
         Me.tsTeam.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DEF"}
-        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.ppzRight
+        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsTeam.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEFENSE"}
         Me.tsTeam.TabWidth = 100
         Me.tsTeam.TotalTabs = 6
@@ -63,7 +63,7 @@ Partial Class frmRankOrder
         Me.tsIndividual.Size = New System.Drawing.Size(100, 224)
         Me.tsIndividual.TabIndex = 25
         Me.tsIndividual.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DL", "LB", "DB"}
-        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.ppzRight
+        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsIndividual.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEF LINEMAN", "LINEBACKER", "SECONDARY"}
         Me.tsIndividual.TabWidth = 100
         Me.tsIndividual.TotalTabs = 8
@@ -71,7 +71,7 @@ Partial Class frmRankOrder
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(251, 472)
         Me.btnOK.Name = "btnOK"
@@ -80,7 +80,7 @@ Partial Class frmRankOrder
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(403, 472)
         Me.btnCancel.Name = "btnCancel"

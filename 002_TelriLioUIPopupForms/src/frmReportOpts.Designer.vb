@@ -200,7 +200,7 @@ Partial Friend Class frmReportOpts
         '
         'btnCancel
         '
-        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Small_Style
+        Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnCancel.Caption = "CANCEL"
         Me.btnCancel.Location = New System.Drawing.Point(328, 304)
         Me.btnCancel.Name = "btnCancel"
@@ -209,7 +209,7 @@ Partial Friend Class frmReportOpts
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Small_Style
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(136, 304)
         Me.btnOK.Name = "btnOK"

@@ -110,13 +110,13 @@ Partial Class frmSearch
 		Me.cmbTeam.Size = New System.Drawing.Size(304, 22)
 		Me.cmbTeam.TabIndex = 13
 		Me.cmbTeam.TextSelected = Nothing
-		Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.medium
+		Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
 		Me.btnCancel.Caption = "CANCEL"
 		Me.btnCancel.Location = New System.Drawing.Point(273, 232)
 		Me.btnCancel.Name = "btnCancel"
 		Me.btnCancel.Size = New System.Drawing.Size(114, 23)
 		Me.btnCancel.TabIndex = 14
-		Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.medium
+		Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
 		Me.btnOK.Caption = "OK"
 		Me.btnOK.Location = New System.Drawing.Point(125, 232)
 		Me.btnOK.Name = "btnOK"
@@ -124,7 +124,7 @@ Partial Class frmSearch
 		Me.btnOK.TabIndex = 15
         Me.txtNumber.Location = New System.Drawing.Point(140, 184)
         Me.txtNumber.Name = "txtNumber"
-        Me.txtNumber.NumberType = TelriLio.UI.Controls.PPZNumericTextBox.NumericalTypes.Positive
+        Me.txtNumber.NumberType = TelriLio.UI.Controls.PPZNumericTextBox.NumericalTypes.NaturalNumber
         Me.txtNumber.PatternFull = "^[\-]?[0-9]+$"
         Me.txtNumber.PatternPartial = "^[\-]?[0-9]*$"
         Me.txtNumber.Size = New System.Drawing.Size(304, 21)

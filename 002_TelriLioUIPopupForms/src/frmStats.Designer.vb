@@ -331,14 +331,14 @@ Partial Class frmStats
         Me.tsStats.Size = New System.Drawing.Size(100, 196)
         Me.tsStats.TabIndex = 29
         Me.tsStats.TabKey = New String() {"Key 1", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing}
-        Me.tsStats.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.Left
+        Me.tsStats.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsStats.TabText = New String() {"PROJECTED", "YEARLY TOTALS", "2003 WEEKLY", "2002 WEEKLY", "2001 WEEKLY", "VITALS", "NEWS"}
         Me.tsStats.TabWidth = 100
         Me.tsStats.TotalTabs = 7
         '
         'btnOK
         '
-        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnOK.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnOK.Caption = "OK"
         Me.btnOK.Location = New System.Drawing.Point(455, 456)
         Me.btnOK.Name = "btnOK"
@@ -409,7 +409,7 @@ Partial Class frmStats
         '
         'btnTransactions
         '
-        Me.btnTransactions.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnTransactions.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnTransactions.Caption = "TRANSACTION"
         Me.btnTransactions.Location = New System.Drawing.Point(512, 280)
         Me.btnTransactions.Name = "btnTransactions"
@@ -418,7 +418,7 @@ Partial Class frmStats
         '
         'btnNews
         '
-        Me.btnNews.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnNews.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnNews.Caption = "NEWS"
         Me.btnNews.Location = New System.Drawing.Point(344, 280)
         Me.btnNews.Name = "btnNews"
@@ -427,7 +427,7 @@ Partial Class frmStats
         '
         'btnInjuries
         '
-        Me.btnInjuries.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnInjuries.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
         Me.btnInjuries.Caption = "INJURIES"
         Me.btnInjuries.Location = New System.Drawing.Point(176, 280)
         Me.btnInjuries.Name = "btnInjuries"

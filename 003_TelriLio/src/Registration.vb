@@ -26,7 +26,7 @@ Public Class Registration
 
     Public Shared Function ValidateStatDB() As Boolean
         If Not XValidateStatDB() Then
-            UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Could not validate stat database.")
+            UI.PopupForms.MessageBox.PPZMessageBox.Show("Could not validate stat database.")
             Return False
         End If
         Return True

@@ -14,7 +14,7 @@ Friend Class clsRegistry
     Private regKey As RegistryKey
 
     Public Sub New()
-        regKey = Registry.LocalMachine.CreateSubKey(REG_PATH & "_" & TelriLio.BRAMEREXApplication.ProductYear)
+        regKey = Registry.LocalMachine.CreateSubKey(REG_PATH & "_" & TelriLio.PPZApplication.ProductYear)
     End Sub
 
     Public ReadOnly Property RegistrationCode() As String

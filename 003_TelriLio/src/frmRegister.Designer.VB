@@ -1,5 +1,5 @@
     Partial Class frmRegister
-        Inherits TelriLio.UI.PopupForms.BRAMEREXPopup
+        Inherits TelriLio.UI.PopupForms.PPZPopup
 
         'Form overrides dispose to clean up the component list.
         Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
@@ -22,11 +22,11 @@
         Public WithEvents Line1 As System.Windows.Forms.Label
         Public WithEvents lblRegCode As System.Windows.Forms.Label
         Public WithEvents lblEmail As System.Windows.Forms.Label
-        Friend WithEvents txtEmail As SolmeRex.BRAMEREXTextBox
-        Friend WithEvents txtRegCode As SolmeRex.BRAMEREXTextBox
-        Friend WithEvents btnSubmit As SolmeRex.BRAMEREXButton
-        Friend WithEvents btnRequest As SolmeRex.BRAMEREXButton
-        Friend WithEvents btnCancel As SolmeRex.BRAMEREXButton
+        Friend WithEvents txtEmail As SolmeRex.PPZTextBox
+        Friend WithEvents txtRegCode As SolmeRex.PPZTextBox
+        Friend WithEvents btnSubmit As SolmeRex.PPZButton
+        Friend WithEvents btnRequest As SolmeRex.PPZButton
+        Friend WithEvents btnCancel As SolmeRex.PPZButton
         'NOTE: The following procedure is required by the Windows Form Designer
         'It can be modified using the Windows Form Designer.
         'Do not modify it using the code editor.
@@ -41,11 +41,11 @@
             Me.Line1 = New System.Windows.Forms.Label
             Me.lblRegCode = New System.Windows.Forms.Label
             Me.lblEmail = New System.Windows.Forms.Label
-            Me.txtEmail = New SolmeRex.BRAMEREXTextBox
-            Me.txtRegCode = New SolmeRex.BRAMEREXTextBox
-            Me.btnSubmit = New SolmeRex.BRAMEREXButton
-            Me.btnRequest = New SolmeRex.BRAMEREXButton
-            Me.btnCancel = New SolmeRex.BRAMEREXButton
+            Me.txtEmail = New SolmeRex.PPZTextBox
+            Me.txtRegCode = New SolmeRex.PPZTextBox
+            Me.btnSubmit = New SolmeRex.PPZButton
+            Me.btnRequest = New SolmeRex.PPZButton
+            Me.btnCancel = New SolmeRex.PPZButton
             Me.SuspendLayout()
             '
             'Line4
@@ -150,7 +150,7 @@
             '
             'btnSubmit
             '
-            Me.btnSubmit.ButtonSize = SolmeRex.BRAMEREXButton.ButtonType.Medium
+            Me.btnSubmit.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
             Me.btnSubmit.Caption = "SUBMIT"
             Me.btnSubmit.Location = New System.Drawing.Point(56, 336)
             Me.btnSubmit.Name = "btnSubmit"
@@ -159,7 +159,7 @@
             '
             'btnRequest
             '
-            Me.btnRequest.ButtonSize = SolmeRex.BRAMEREXButton.ButtonType.Medium
+            Me.btnRequest.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
             Me.btnRequest.Caption = "REQUEST"
             Me.btnRequest.Location = New System.Drawing.Point(224, 336)
             Me.btnRequest.Name = "btnRequest"
@@ -168,7 +168,7 @@
             '
             'btnCancel
             '
-            Me.btnCancel.ButtonSize = SolmeRex.BRAMEREXButton.ButtonType.Medium
+            Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
             Me.btnCancel.Caption = "CANCEL"
             Me.btnCancel.Location = New System.Drawing.Point(392, 336)
             Me.btnCancel.Name = "btnCancel"

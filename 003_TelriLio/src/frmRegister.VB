@@ -19,7 +19,7 @@
             If Not mbOK Then
                 Dim oReg As New clsRegistry
                 If Not oReg.IsRegistered Then
-                    TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("You must register before using TelriLio.")
+                    TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("You must register before using TelriLio.")
                 End If
                 oReg = Nothing
             End If
@@ -36,7 +36,7 @@
             txtRegCode.Text = txtRegCode.Text.Trim()
 
             If txtEmail.Text = "" Then
-                TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("You must enter an email address.")
+                TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("You must enter an email address.")
                 Exit Sub
             End If
 
@@ -45,7 +45,7 @@
                 Exit Sub
             End If
 
-            TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Your request for registration information was successfully sent.  Check your email for your registration info.")
+            TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Your request for registration information was successfully sent.  Check your email for your registration info.")
         End Sub
 
         Private Function XSubmitRegistration() As Boolean
@@ -76,9 +76,9 @@
 
                 If sResult.ToUpper() <> "TRUE" Then
                     If sMessage.Length = 0 Then
-                        TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Invalid response from the registration server.")
+                        TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Invalid response from the registration server.")
                     Else
-                        TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show(sMessage)
+                        TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show(sMessage)
                     End If
                     XSubmitRegistration = False
                     Exit Try
@@ -86,7 +86,7 @@
 
                 clsReg = New clsRegistry
                 If Not clsReg.IsValidKey(txtEmail.Text, txtRegCode.Text, sKey) Then
-                    TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Invalid registration key from the server.")
+                    TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Invalid registration key from the server.")
                     XSubmitRegistration = False
                     Exit Try
                 End If
@@ -94,14 +94,14 @@
                 clsReg.SaveRegistration(txtEmail.Text, txtRegCode.Text)
 
                 If Not XClaimStatDB(txtRegCode.Text) Then
-                    TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Couldn't update stat file after registration.")
+                    TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Couldn't update stat file after registration.")
                     XSubmitRegistration = False
                     Exit Try
                 End If
 
                 XSubmitRegistration = True
             Catch se As Exception
-                TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Failed getting a response from the registration server." & vbCrLf & se.Message)
+                TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Failed getting a response from the registration server." & vbCrLf & se.Message)
                 XSubmitRegistration = False
             Finally
                 xr = Nothing
@@ -161,9 +161,9 @@
 
                 If sResult.ToUpper() <> "TRUE" Then
                     If sMessage.Length = 0 Then
-                        TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Invalid response from the registration server.")
+                        TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Invalid response from the registration server.")
                     Else
-                        TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show(sMessage)
+                        TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show(sMessage)
                     End If
                     XRequestInfo = False
                     Exit Try
@@ -171,7 +171,7 @@
 
                 XRequestInfo = True
             Catch se As Exception
-                TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Failed getting a response from the registration server." & vbCrLf & se.Message)
+                TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Failed getting a response from the registration server." & vbCrLf & se.Message)
                 XRequestInfo = False
             Finally
                 xr = Nothing
@@ -191,10 +191,10 @@
             txtRegCode.Text = txtRegCode.Text.Trim()
 
             If txtEmail.Text = "" Then
-                TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("You must enter an email address.")
+                TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("You must enter an email address.")
                 Exit Sub
             ElseIf txtRegCode.Text = "" Then
-                TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("You must enter a registration code.")
+                TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("You must enter a registration code.")
                 Exit Sub
             End If
 
@@ -203,7 +203,7 @@
                 Exit Sub
             End If
 
-            TelriLio.UI.PopupForms.MessageBox.BRAMEREXMessageBox.Show("Registration was successful.")
+            TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Registration was successful.")
             mbOK = True
             Me.Hide()
         End Sub

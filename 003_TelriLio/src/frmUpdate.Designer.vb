@@ -96,7 +96,7 @@ Partial Class frmUpdate
 		'
 		'btnGetStats
 		'
-		Me.btnGetStats.ButtonSize = SolmeRex.PPZButton.ButtonType.Default
+		Me.btnGetStats.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
 		Me.btnGetStats.Caption = "GET STATS"
 		Me.btnGetStats.Location = New System.Drawing.Point(224, 240)
 		Me.btnGetStats.Name = "btnGetStats"
@@ -105,7 +105,7 @@ Partial Class frmUpdate
 		'
 		'btnCancel
 		'
-		Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.Default
+		Me.btnCancel.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
 		Me.btnCancel.Caption = "CANCEL"
 		Me.btnCancel.Location = New System.Drawing.Point(392, 240)
 		Me.btnCancel.Name = "btnCancel"
@@ -114,7 +114,7 @@ Partial Class frmUpdate
 		'
 		'btnFindUpdates
 		'
-		Me.btnFindUpdates.ButtonSize = SolmeRex.PPZButton.ButtonType.Default
+		Me.btnFindUpdates.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonPopup
 		Me.btnFindUpdates.Caption = "FIND UPDATES"
 		Me.btnFindUpdates.Location = New System.Drawing.Point(56, 240)
 		Me.btnFindUpdates.Name = "btnFindUpdates"

@@ -70,7 +70,7 @@ Partial Class frmCompare
         '
         'btnAnalysis
         '
-        Me.btnAnalysis.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnAnalysis.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnAnalysis.Caption = "ANALYSIS"
         Me.btnAnalysis.Location = New System.Drawing.Point(8, 560)
         Me.btnAnalysis.Name = "btnAnalysis"
@@ -79,7 +79,7 @@ Partial Class frmCompare
         '
         'btnReset
         '
-        Me.btnReset.ButtonSize = SolmeRex.PPZButton.ButtonType.Small
+        Me.btnReset.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnReset.Caption = "RESET"
         Me.btnReset.Location = New System.Drawing.Point(208, 560)
         Me.btnReset.Name = "btnReset"
@@ -158,7 +158,7 @@ Partial Class frmCompare
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.imgClose
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)

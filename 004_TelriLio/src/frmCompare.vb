@@ -249,9 +249,9 @@ ShowResults:
 			Exit Sub
 		End If
 		
-		If clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+		If clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 			lblRecStarter.Text = lblTeam.Text
-		ElseIf clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+		ElseIf clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 			lblRecStarter.Text = lblCompare.Text
 		Else
 			lblRecStarter.Text = "DRAW"
@@ -261,9 +261,9 @@ ShowResults:
 			cdr = cdt.NewRow
 			' In the bye-week row, Team1 maps to the right arrow and Team2 to the left. The other
 			' factor rows map Team1 to the left.
-			If clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+			If clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 				cdr.Item(0) = LV_ARROW_RIGHT
-			ElseIf clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+			ElseIf clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 				cdr.Item(0) = LV_ARROW_LEFT
 			Else
 				cdr.Item(0) = LV_DASH
@@ -273,9 +273,9 @@ ShowResults:
 			
 		Else
 			cdr = cdt.NewRow
-			If clsA.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+			If clsA.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 				cdr.Item(0) = LV_ARROW_LEFT
-			ElseIf clsA.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+			ElseIf clsA.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 				cdr.Item(0) = LV_ARROW_RIGHT
 			Else
 				cdr.Item(0) = LV_DASH
@@ -284,9 +284,9 @@ ShowResults:
 			cdt.Rows.Add(cdr)
 			
 			cdr = cdt.NewRow
-			If clsA.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+			If clsA.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 				cdr.Item(0) = LV_ARROW_LEFT
-			ElseIf clsA.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+			ElseIf clsA.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 				cdr.Item(0) = LV_ARROW_RIGHT
 			Else
 				cdr.Item(0) = LV_DASH
@@ -295,9 +295,9 @@ ShowResults:
 			cdt.Rows.Add(cdr)
 			
 			cdr = cdt.NewRow
-			If clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+			If clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 				cdr.Item(0) = LV_ARROW_LEFT
-			ElseIf clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+			ElseIf clsA.OpposingTeamRank = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 				cdr.Item(0) = LV_ARROW_RIGHT
 			Else
 				cdr.Item(0) = LV_DASH
@@ -306,9 +306,9 @@ ShowResults:
 			cdt.Rows.Add(cdr)
 			
 			cdr = cdt.NewRow
-			If clsA.TeamRecord = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+			If clsA.TeamRecord = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 				cdr.Item(0) = LV_ARROW_LEFT
-			ElseIf clsA.TeamRecord = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+			ElseIf clsA.TeamRecord = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 				cdr.Item(0) = LV_ARROW_RIGHT
 			Else
 				cdr.Item(0) = LV_DASH
@@ -342,9 +342,9 @@ ShowResults:
 		lblRecStarter.ForeColor = System.Drawing.Color.Black
 		' This overwrites the team-name text set earlier with the chosen player's first and last
 		' name.
-		If clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.Team1 Then
+		If clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1 Then
 			lblRecStarter.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 1) & " " & dgTeam.Item(dgTeam.CurrentRowIndex, 2)
-		ElseIf clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.Team2 Then 
+		ElseIf clsA.Starter = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2 Then 
 			lblRecStarter.Text = dgCompare.Item(dgCompare.CurrentRowIndex, 1) & " " & dgCompare.Item(dgCompare.CurrentRowIndex, 2)
 		Else
 			lblRecStarter.Text = "DRAW"

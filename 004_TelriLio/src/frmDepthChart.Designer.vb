@@ -464,7 +464,7 @@ Partial Class frmDepthChart
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.Circle
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)

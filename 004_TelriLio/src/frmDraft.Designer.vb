@@ -55,7 +55,7 @@ Partial Friend Class frmDraft
         Me.tsTeam.Size = New System.Drawing.Size(100, 168)
         Me.tsTeam.TabIndex = 24
         Me.tsTeam.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DEF"}
-        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.Left
+        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsTeam.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEFENSE"}
         Me.tsTeam.TabWidth = 100
         Me.tsTeam.TotalTabs = 6
@@ -68,7 +68,7 @@ Partial Friend Class frmDraft
         Me.tsIndividual.Size = New System.Drawing.Size(100, 224)
         Me.tsIndividual.TabIndex = 23
         Me.tsIndividual.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DL", "LB", "DB"}
-        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.Left
+        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsIndividual.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEF LINEMAN", "LINEBACKER", "SECONDARY"}
         Me.tsIndividual.TabWidth = 100
         Me.tsIndividual.TotalTabs = 8
@@ -107,7 +107,7 @@ Partial Friend Class frmDraft
         '
         'btnLookup
         '
-        Me.btnLookup.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnLookup.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnLookup.Caption = "PLAYER LOOKUP"
         Me.btnLookup.Location = New System.Drawing.Point(416, 576)
         Me.btnLookup.Name = "btnLookup"
@@ -116,7 +116,7 @@ Partial Friend Class frmDraft
         '
         'btnPrep
         '
-        Me.btnPrep.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnPrep.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnPrep.Caption = "PREP DRAFT"
         Me.btnPrep.Location = New System.Drawing.Point(16, 536)
         Me.btnPrep.Name = "btnPrep"
@@ -125,7 +125,7 @@ Partial Friend Class frmDraft
         '
         'btnStartDraft
         '
-        Me.btnStartDraft.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnStartDraft.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnStartDraft.Caption = "START DRAFT"
         Me.btnStartDraft.Location = New System.Drawing.Point(16, 576)
         Me.btnStartDraft.Name = "btnStartDraft"
@@ -134,7 +134,7 @@ Partial Friend Class frmDraft
         '
         'btnClearDraft
         '
-        Me.btnClearDraft.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnClearDraft.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnClearDraft.Caption = "CLEAR DRAFT"
         Me.btnClearDraft.Location = New System.Drawing.Point(216, 576)
         Me.btnClearDraft.Name = "btnClearDraft"
@@ -143,7 +143,7 @@ Partial Friend Class frmDraft
         '
         'btnMock
         '
-        Me.btnMock.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnMock.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnMock.Caption = "MOCK DRAFT"
         Me.btnMock.Location = New System.Drawing.Point(216, 536)
         Me.btnMock.Name = "btnMock"
@@ -164,7 +164,7 @@ Partial Friend Class frmDraft
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.Small
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)
@@ -214,7 +214,7 @@ Partial Friend Class frmDraft
         '
         'btnAdjust
         '
-        Me.btnAdjust.ButtonSize = SolmeRex.PPZButton.ButtonType.Medium
+        Me.btnAdjust.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnAdjust.Caption = "ADJUST RANK ORDER"
         Me.btnAdjust.Location = New System.Drawing.Point(416, 536)
         Me.btnAdjust.Name = "btnAdjust"

@@ -55,7 +55,7 @@ Partial Friend Class frmDraft
     Private Sub btnClearDraft_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnClearDraft.Click
         Dim clsSQL As New clsSQL
 
-        If PPZMessageBox.Show("This will erase the current draft.  Are you sure you want to continue?", PPZMessageBoxStyle.OK_Cancel) = PPZMessageBoxResult.Ok Then
+        If PPZMessageBox.Show("This will erase the current draft.  Are you sure you want to continue?", PPZMessageBoxStyle.OKCancel) = PPZMessageBoxResult.Ok Then
             clsSQL.D_PlayerDraft(cDatabase, mlLeagueID)
             clsSQL.D_TeamPlayerDraft(cDatabase, 0, "")
             clsSQL.D_DraftOrder(cDatabase, mlLeagueID, "")
@@ -157,7 +157,7 @@ studBallerStop:
         Dim clsSQL As New clsSQL
 
         If PPZMessageBox.Show("This will clear all prior rankings." & vbNewLine & vbNewLine & _
-                    "Do you wish to rank the players.", PPZMessageBoxStyle.OK_Cancel) = PPZMessageBoxResult.No Then Exit Sub
+                    "Do you wish to rank the players.", PPZMessageBoxStyle.OKCancel) = PPZMessageBoxResult.No Then Exit Sub
 
         PrepDraft.Show(cDatabase, mlLeagueID, mbCanDraft, mbInSeason)
         If mbCanDraft Then PPZMessageBox.Show("Prep Draft completed successfully." & vbNewLine & vbNewLine & IIf(Not mbInSeason, "You many start the draft at anytime.", ""))

@@ -50,7 +50,7 @@
         '
         'btnNews
         '
-        Me.btnNews.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnNews.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnNews.Caption = "NEWS"
         Me.btnNews.Location = New System.Drawing.Point(208, 568)
         Me.btnNews.Name = "btnNews"
@@ -59,7 +59,7 @@
         '
         'btnTransactions
         '
-        Me.btnTransactions.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnTransactions.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnTransactions.Caption = "TRANSACTIONS"
         Me.btnTransactions.Location = New System.Drawing.Point(400, 568)
         Me.btnTransactions.Name = "btnTransactions"
@@ -68,7 +68,7 @@
         '
         'btnInjuries
         '
-        Me.btnInjuries.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnInjuries.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnInjuries.Caption = "INJURIES"
         Me.btnInjuries.Location = New System.Drawing.Point(16, 568)
         Me.btnInjuries.Name = "btnInjuries"
@@ -77,7 +77,7 @@
         '
         'btnPrint
         '
-        Me.btnPrint.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnPrint.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnPrint.Caption = "PRINT"
         Me.btnPrint.Location = New System.Drawing.Point(712, 528)
         Me.btnPrint.Name = "btnPrint"
@@ -86,7 +86,7 @@
         '
         'btnSave
         '
-        Me.btnSave.ButtonSize = SolmeRex.PPZButton.ButtonType.Standard
+        Me.btnSave.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnSave.Caption = "SAVE"
         Me.btnSave.Location = New System.Drawing.Point(712, 568)
         Me.btnSave.Name = "btnSave"
@@ -95,7 +95,7 @@
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = Global.PPZCloseButton.ButtonImageType.Close
+        Me.btnClose.ButtonType = Global.PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)

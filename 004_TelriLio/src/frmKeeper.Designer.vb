@@ -59,14 +59,14 @@ Partial Class frmKeeper
         Me.tsTeam.Size = New System.Drawing.Size(100, 168)
         Me.tsTeam.TabIndex = 15
         Me.tsTeam.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DEF"}
-        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.Left
+        Me.tsTeam.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsTeam.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEFENSE"}
         Me.tsTeam.TabWidth = 100
         Me.tsTeam.TotalTabs = 6
         '
         'btnADD
         '
-        Me.btnADD.ButtonSize = SolmeRex.PPZButton.ButtonType.lgButton
+        Me.btnADD.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnADD.Caption = "ADD KEEPERS"
         Me.btnADD.Location = New System.Drawing.Point(152, 552)
         Me.btnADD.Name = "btnADD"
@@ -81,7 +81,7 @@ Partial Class frmKeeper
         Me.tsIndividual.Size = New System.Drawing.Size(100, 224)
         Me.tsIndividual.TabIndex = 22
         Me.tsIndividual.TabKey = New String() {"QB", "RB", "WR", "TE", "K", "DL", "LB", "DB"}
-        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.Left
+        Me.tsIndividual.TabPosition = SolmeRex.PPZTabStrip.vTabPosition.vTabVertical
         Me.tsIndividual.TabText = New String() {"QUARTERBACK", "RUNNING BACK", "WIDE RECEIVER", "TIGHT END", "KICKER", "DEF LINEMAN", "LINEBACKER", "SECONDARY"}
         Me.tsIndividual.TabWidth = 100
         Me.tsIndividual.TotalTabs = 8
@@ -153,7 +153,7 @@ Partial Class frmKeeper
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.lgButton
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)

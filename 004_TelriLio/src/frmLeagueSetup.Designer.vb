@@ -621,7 +621,7 @@ Partial Class frmLeagueSetup
         '
         'btnUpdate
         '
-        Me.btnUpdate.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnUpdate.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnUpdate.Caption = "UPDATE"
         Me.btnUpdate.Location = New System.Drawing.Point(728, 544)
         Me.btnUpdate.Name = "btnUpdate"
@@ -1075,7 +1075,7 @@ Partial Class frmLeagueSetup
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.Normal
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)
@@ -1083,7 +1083,7 @@ Partial Class frmLeagueSetup
         '
         'btnDraftOrder
         '
-        Me.btnDraftOrder.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnDraftOrder.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnDraftOrder.Caption = "SET DRAFT ORDER"
         Me.btnDraftOrder.Location = New System.Drawing.Point(728, 424)
         Me.btnDraftOrder.Name = "btnDraftOrder"

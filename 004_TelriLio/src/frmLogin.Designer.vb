@@ -69,7 +69,7 @@ Partial Class frmLogin
         '
         'btnBrowseLeague
         '
-        Me.btnBrowseLeague.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnBrowseLeague.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnBrowseLeague.Caption = "BROWSE LEAGUE"
         Me.btnBrowseLeague.Location = New System.Drawing.Point(465, 528)
         Me.btnBrowseLeague.Name = "btnBrowseLeague"
@@ -78,7 +78,7 @@ Partial Class frmLogin
         '
         'btnCreateLeague
         '
-        Me.btnCreateLeague.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnCreateLeague.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnCreateLeague.Caption = "CREATE LEAGUE"
         Me.btnCreateLeague.Location = New System.Drawing.Point(265, 528)
         Me.btnCreateLeague.Name = "btnCreateLeague"

@@ -146,7 +146,7 @@ Partial Class frmParent
         '
         'btnEnd
         '
-        Me.btnEnd.ButtonType = PPZCloseButton.ButtonImageType.Close
+        Me.btnEnd.ButtonType = PPZCloseButton.ButtonImageType.ButtonExit
         Me.btnEnd.Location = New System.Drawing.Point(968, 12)
         Me.btnEnd.Name = "btnEnd"
         Me.btnEnd.Size = New System.Drawing.Size(43, 32)
@@ -187,7 +187,7 @@ Partial Class frmParent
         '
         'mnuItem12
         '
-        Me.mnuItem12.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem12.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem12.Caption = "HELP"
         Me.mnuItem12.Location = New System.Drawing.Point(0, 296)
         Me.mnuItem12.Name = "mnuItem12"
@@ -197,7 +197,7 @@ Partial Class frmParent
         '
         'mnuItem11
         '
-        Me.mnuItem11.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem11.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem11.Caption = "STAT UPDATES"
         Me.mnuItem11.Location = New System.Drawing.Point(0, 270)
         Me.mnuItem11.Name = "mnuItem11"
@@ -207,7 +207,7 @@ Partial Class frmParent
         '
         'mnuItem10
         '
-        Me.mnuItem10.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem10.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem10.Caption = "PDA SETUP"
         Me.mnuItem10.Location = New System.Drawing.Point(0, 216)
         Me.mnuItem10.Name = "mnuItem10"
@@ -217,7 +217,7 @@ Partial Class frmParent
         '
         'mnuItem9
         '
-        Me.mnuItem9.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem9.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem9.Caption = "ABOUT TELRILIO"
         Me.mnuItem9.Location = New System.Drawing.Point(0, 243)
         Me.mnuItem9.Name = "mnuItem9"
@@ -228,7 +228,7 @@ Partial Class frmParent
         'mnuItem8
         '
         Me.mnuItem8.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem8.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem8.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem8.Caption = "ANALYSIS"
         Me.mnuItem8.Location = New System.Drawing.Point(0, 189)
         Me.mnuItem8.Name = "mnuItem8"
@@ -239,7 +239,7 @@ Partial Class frmParent
         'mnuItem7
         '
         Me.mnuItem7.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem7.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem7.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem7.Caption = "REPORTS"
         Me.mnuItem7.Location = New System.Drawing.Point(0, 162)
         Me.mnuItem7.Name = "mnuItem7"
@@ -250,7 +250,7 @@ Partial Class frmParent
         'mnuItem6
         '
         Me.mnuItem6.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem6.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem6.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem6.Caption = "DRAFTING"
         Me.mnuItem6.Location = New System.Drawing.Point(0, 135)
         Me.mnuItem6.Name = "mnuItem6"
@@ -261,7 +261,7 @@ Partial Class frmParent
         'mnuItem5
         '
         Me.mnuItem5.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem5.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem5.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem5.Caption = "KEEPER"
         Me.mnuItem5.Location = New System.Drawing.Point(0, 108)
         Me.mnuItem5.Name = "mnuItem5"
@@ -272,7 +272,7 @@ Partial Class frmParent
         'mnuItem4
         '
         Me.mnuItem4.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem4.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem4.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem4.Caption = "DEPTH CHART"
         Me.mnuItem4.Location = New System.Drawing.Point(0, 81)
         Me.mnuItem4.Name = "mnuItem4"
@@ -283,7 +283,7 @@ Partial Class frmParent
         'mnuItem3
         '
         Me.mnuItem3.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem3.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem3.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem3.Caption = "SCORE SETUP"
         Me.mnuItem3.Location = New System.Drawing.Point(0, 54)
         Me.mnuItem3.Name = "mnuItem3"
@@ -294,7 +294,7 @@ Partial Class frmParent
         'mnuItem2
         '
         Me.mnuItem2.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem2.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem2.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem2.Caption = "TEAM SETUP"
         Me.mnuItem2.Location = New System.Drawing.Point(0, 27)
         Me.mnuItem2.Name = "mnuItem2"
@@ -305,7 +305,7 @@ Partial Class frmParent
         'mnuItem1
         '
         Me.mnuItem1.BackColor = System.Drawing.Color.FromArgb(CType(CType(165, Byte), Integer), CType(CType(172, Byte), Integer), CType(CType(178, Byte), Integer))
-        Me.mnuItem1.ButtonSize = SolmeRex.PPZButton.ButtonType._198x27
+        Me.mnuItem1.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonMenu
         Me.mnuItem1.Caption = "LEAGUE SETUP"
         Me.mnuItem1.Location = New System.Drawing.Point(0, 0)
         Me.mnuItem1.Name = "mnuItem1"

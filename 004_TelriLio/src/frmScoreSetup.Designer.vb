@@ -67,7 +67,7 @@
         '
         'btnDelete
         '
-        Me.btnDelete.ButtonSize = SolmeRex.PPZButton.ButtonType.SmallBtn
+        Me.btnDelete.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnDelete.Caption = "DELETE"
         Me.btnDelete.Location = New System.Drawing.Point(224, 8)
         Me.btnDelete.Name = "btnDelete"
@@ -76,7 +76,7 @@
         '
         'btnAccept
         '
-        Me.btnAccept.ButtonSize = SolmeRex.PPZButton.ButtonType.SmallBtn
+        Me.btnAccept.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnAccept.Caption = "APPLY"
         Me.btnAccept.Location = New System.Drawing.Point(16, 8)
         Me.btnAccept.Name = "btnAccept"
@@ -85,7 +85,7 @@
         '
         'btnTier
         '
-        Me.btnTier.ButtonSize = SolmeRex.PPZButton.ButtonType.SmallBtn
+        Me.btnTier.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnTier.Caption = "TIER"
         Me.btnTier.Location = New System.Drawing.Point(128, 48)
         Me.btnTier.Name = "btnTier"
@@ -170,7 +170,7 @@
         Me.txtPoints.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPoints.Location = New System.Drawing.Point(120, 37)
         Me.txtPoints.Name = "txtPoints"
-        Me.txtPoints.NumberType = TelriLio.UI.Controls.PPZNumericTextBox.NumericalTypes.Integer
+        Me.txtPoints.NumberType = TelriLio.UI.Controls.PPZNumericTextBox.NumericalTypes.IntegerNumber
         Me.txtPoints.PatternFull = "^[\-]?[0-9]+$"
         Me.txtPoints.PatternPartial = "^[\-]?[0-9]*$"
         Me.txtPoints.Size = New System.Drawing.Size(192, 20)
@@ -317,7 +317,7 @@
         '
         'btnTierAccept
         '
-        Me.btnTierAccept.ButtonSize = SolmeRex.PPZButton.ButtonType.SmallBtn
+        Me.btnTierAccept.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnTierAccept.Caption = "ADD"
         Me.btnTierAccept.Location = New System.Drawing.Point(16, 8)
         Me.btnTierAccept.Name = "btnTierAccept"
@@ -326,7 +326,7 @@
         '
         'btnFlatRate
         '
-        Me.btnFlatRate.ButtonSize = SolmeRex.PPZButton.ButtonType.SmallBtn
+        Me.btnFlatRate.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnFlatRate.Caption = "FLAT RATE"
         Me.btnFlatRate.Location = New System.Drawing.Point(224, 8)
         Me.btnFlatRate.Name = "btnFlatRate"
@@ -335,7 +335,7 @@
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.DiamondClose
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)

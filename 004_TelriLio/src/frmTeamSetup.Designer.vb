@@ -67,7 +67,7 @@ Imports TelriLio.UI.Controls
         '
         'btnReset
         '
-        Me.btnReset.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnReset.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnReset.Caption = "RESET"
         Me.btnReset.Location = New System.Drawing.Point(720, 432)
         Me.btnReset.Name = "btnReset"
@@ -77,7 +77,7 @@ Imports TelriLio.UI.Controls
         '
         'btnDelete
         '
-        Me.btnDelete.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnDelete.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnDelete.Caption = "DELETE"
         Me.btnDelete.Location = New System.Drawing.Point(720, 472)
         Me.btnDelete.Name = "btnDelete"
@@ -87,7 +87,7 @@ Imports TelriLio.UI.Controls
         '
         'btnUpdate
         '
-        Me.btnUpdate.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnUpdate.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnUpdate.Caption = "UPDATE"
         Me.btnUpdate.Location = New System.Drawing.Point(720, 512)
         Me.btnUpdate.Name = "btnUpdate"
@@ -97,7 +97,7 @@ Imports TelriLio.UI.Controls
         '
         'btnAdd
         '
-        Me.btnAdd.ButtonSize = SolmeRex.PPZButton.ButtonType.Large
+        Me.btnAdd.ButtonSize = SolmeRex.PPZButton.ButtonType.ButtonForm
         Me.btnAdd.Caption = "ADD"
         Me.btnAdd.Location = New System.Drawing.Point(720, 552)
         Me.btnAdd.Name = "btnAdd"
@@ -273,7 +273,7 @@ Imports TelriLio.UI.Controls
         '
         'btnClose
         '
-        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.CloseLarge
+        Me.btnClose.ButtonType = PPZCloseButton.ButtonImageType.ButtonClose
         Me.btnClose.Location = New System.Drawing.Point(880, 2)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(38, 38)
@@ -285,7 +285,7 @@ Imports TelriLio.UI.Controls
         Me.txtFeePaid.Location = New System.Drawing.Point(136, 149)
         Me.txtFeePaid.MaxLength = 7
         Me.txtFeePaid.Name = "txtFeePaid"
-        Me.txtFeePaid.NumberType = PPZNumericTextBox.NumericalTypes.PositiveDoubleNumeric
+        Me.txtFeePaid.NumberType = PPZNumericTextBox.NumericalTypes.FloatingPointNonNegativeNumber
         Me.txtFeePaid.PatternFull = "^[0-9]*\.?[0-9]+$"
         Me.txtFeePaid.PatternPartial = "^[0-9]*[\.]?[0-9]*$"
         Me.txtFeePaid.Size = New System.Drawing.Size(88, 20)
@@ -298,7 +298,7 @@ Imports TelriLio.UI.Controls
         Me.txtStill.Location = New System.Drawing.Point(360, 149)
         Me.txtStill.MaxLength = 7
         Me.txtStill.Name = "txtStill"
-        Me.txtStill.NumberType = PPZNumericTextBox.NumericalTypes.IntegerNumberic
+        Me.txtStill.NumberType = PPZNumericTextBox.NumericalTypes.IntegerNumber
         Me.txtStill.PatternFull = "^[\-]?[0-9]*\.?[0-9]+$"
         Me.txtStill.PatternPartial = "^[\-]?[0-9]*[\.]?[0-9]*$"
         Me.txtStill.Size = New System.Drawing.Size(112, 20)

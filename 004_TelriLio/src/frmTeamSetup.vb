@@ -77,7 +77,7 @@ Friend Class frmTeamSetup
         End If
 
         ' Answering No leaves the team and the fields untouched.
-        If PopupForms.MessageBox.PPZMessageBox.Show("Are you sure you want to delete team " & txtTeamName.Text, PopupForms.MessageBox.PPZMessageBoxStyle.ButtonYesNo) = PopupForms.MessageBox.PPZMessageBoxResult.ButtonNo Then Exit Sub
+        If PopupForms.MessageBox.PPZMessageBox.Show("Are you sure you want to delete team " & txtTeamName.Text, PopupForms.MessageBox.PPZMessageBoxStyle.YesNo) = PopupForms.MessageBox.PPZMessageBoxResult.No Then Exit Sub
 
         If Not mcSQL.D_Team(cDatabase, mlTeamID) Then
             PopupForms.MessageBox.PPZMessageBox.Show("Team could not be successfully deleted.")

@@ -98,7 +98,7 @@ ProcError:
         sStream.WriteLine("</i>")
     End Sub
     '
-    Public Sub WriteNewColumn(ByVal sColumnName As String, ByVal sAlign As String, ByVal sColSpan As String, ByVal sFontsize As String, ByVal bFontBold As Boolean, Optional ByVal bAsHeader As Boolean = False, Optional ByVal bNoWrap As Boolean = False)
+    Public Sub WriteNewColumn(ByVal sColumnName As String, Optional ByVal sAlign As String = "middle", Optional ByVal sColSpan As String = "1", Optional ByVal sFontsize As String = "3", Optional ByVal bFontBold As Boolean = False, Optional ByVal bAsHeader As Boolean = False, Optional ByVal bNoWrap As Boolean = False)
         Dim sTag As String
         Dim sNoWrap As String
         '
@@ -117,7 +117,7 @@ ProcError:
         sStream.WriteLine("</FONT></" & sTag & ">")
     End Sub
     '
-    Public Sub WriteDetailLine(ByVal sDetailText As String, ByRef sFontsize As String)
+    Public Sub WriteDetailLine(ByVal sDetailText As String, Optional ByRef sFontsize As String = "2")
         ' Blank or whitespace-only text is replaced by &nbsp; so the cell is never empty.
         If Trim(sDetailText) = "" Then sDetailText = "&nbsp;"
         sStream.WriteLine("        <TD><FONT SIZE=""" & sFontsize & """>")

@@ -1,5 +1,5 @@
 Namespace SolmeRex
-Partial Class BRAMEREXComboBox
+Partial Class PPZComboBox
     Inherits System.Windows.Forms.ComboBox
 
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox

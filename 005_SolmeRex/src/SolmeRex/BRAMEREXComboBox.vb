@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 Namespace SolmeRex
-Public Class BRAMEREXComboBox
+Public Class PPZComboBox
 
     Public Sub New()
         MyBase.New()

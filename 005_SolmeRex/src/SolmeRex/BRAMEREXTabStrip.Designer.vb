@@ -1,6 +1,6 @@
 Namespace SolmeRex
 
-Partial Class BRAMEREXTabStrip
+Partial Class PPZTabStrip
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.

@@ -12,7 +12,7 @@ Namespace SolmeRex
 ' ################################################
 ' ################################################
 
-Public Class BRAMEREXTabStrip
+Public Class PPZTabStrip
 
     ''' <summary>
     ''' This is a strip of Label controls, one per tab, rebuilt from arrText and arrKey. It starts

@@ -1,7 +1,7 @@
 Option Explicit On 
 
 Namespace SolmeRex
-Public Class BRAMEREXTextBox
+Public Class PPZTextBox
     Inherits System.Windows.Forms.TextBox
 
     Private m_Numeric As Boolean

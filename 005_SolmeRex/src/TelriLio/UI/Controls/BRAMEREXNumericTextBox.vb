@@ -1,5 +1,5 @@
 Namespace TelriLio.UI.Controls
-    Public Class BRAMEREXNumericTextBox : Inherits BRAMEREXValidatingTextBox
+    Public Class PPZNumericTextBox : Inherits BRAMEREXValidatingTextBox
 
         Enum NumericalTypes
             ''' <summary>Allows real numbers. The value property returns a Double data type if used.</summary>
