@@ -9,7 +9,7 @@ Friend Class frmPlayerNews
     Public Sub PlayerNews(ByRef cDB As Globals.clsDatabase, ByVal lNewsID As Integer)
         mcDB = cDB
         Dim cSQL As New Globals.clsSQL
-        Dim dsTemp As System.Data.OleDb.OleDbDataReader
+        Dim dsTemp As OleDb.OleDbDataReader
         If cSQL.R_PlayerNewsText(mcDB, dsTemp, lNewsID) Then
             If dsTemp.HasRows Then
                 txtNews.Text = dsTemp.Item("news")

@@ -44,7 +44,7 @@ Friend Class frmPrepDraft
     Dim bHasTeamFlag As Boolean
     Dim cSQL As New Globals.clsSQL
     Dim cDraft As New Globals.clsDraft(mcDB, mlLeague, bIsInSeason)
-    Dim dsTemp2 As System.Data.OleDb.OleDbDataReader
+    Dim dsTemp2 As OleDb.OleDbDataReader
     ' Stops further ticks so the DoEvents calls below cannot start this routine a second time.
     Timer1.Enabled = False
     System.Windows.Forms.Application.DoEvents()

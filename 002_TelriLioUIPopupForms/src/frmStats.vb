@@ -307,7 +307,7 @@ Friend Class frmStats
 
     End Sub
     Private Sub GetVitals()
-        Dim reader As System.Data.OleDb.OleDbDataReader
+        Dim reader As OleDb.OleDbDataReader
         Dim Feet As Integer
         Dim Inch As Integer
         Dim Inches As Integer
@@ -482,7 +482,7 @@ Friend Class frmStats
     Private Sub btnTransactions_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles btnTransactions.Click
         Dim mcHTML As Globals.clsHTMLReport
         Dim mcSQL As New Globals.clsSQL
-        Dim reader As System.Data.OleDb.OleDbDataReader
+        Dim reader As OleDb.OleDbDataReader
 
         mcHTML = New Globals.clsHTMLReport
         If Not mcSQL.R_Last100PlayerTransactions(mcDB, reader, CLng(mlID)) Then
@@ -523,7 +523,7 @@ Friend Class frmStats
     Private Sub btnInjuries_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles btnInjuries.Click
         Dim mcHTML As Globals.clsHTMLReport
         Dim mcSQL As New Globals.clsSQL
-        Dim reader As System.Data.OleDb.OleDbDataReader
+        Dim reader As OleDb.OleDbDataReader
 
         mcHTML = New Globals.clsHTMLReport
         If Not mcSQL.R_Last100PlayerInjuries(mcDB, reader, CLng(mlID)) Then
@@ -574,7 +574,7 @@ Friend Class frmStats
     Private Sub btnNews_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles btnNews.Click
         Dim mcHTML As Globals.clsHTMLReport
         Dim mcSQL As New Globals.clsSQL
-        Dim reader As System.Data.OleDb.OleDbDataReader
+        Dim reader As OleDb.OleDbDataReader
 
         mcHTML = New Globals.clsHTMLReport
         If Not mcSQL.R_Last100PlayerNews(mcDB, reader, CLng(mlID)) Then

@@ -33,7 +33,7 @@ Friend Class frmKeeper
     '===================================================
     Private Sub btnADD_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnADD.Click
         Dim cSQL As clsSQL
-        Dim rs As System.Data.OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader
         Dim intRow As Integer
         Dim intCol As Integer
         Dim lRound As Long
@@ -111,7 +111,7 @@ Friend Class frmKeeper
     '===================================================
     Private Sub mnuUpdateAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdateAll.Click
         Dim cSQL As clsSQL
-        Dim rs As System.Data.OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader
         Dim l As Int32
         Try
             cSQL = New clsSQL
@@ -181,7 +181,7 @@ Friend Class frmKeeper
     '===================================================
     Private Sub frmKeeper_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim cSQL As clsSQL
-        Dim rs As System.Data.OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader
 
         cSQL = New clsSQL
         If cSQL.R_League(cDatabase, rs, "leaRounds, leaOffTotal, leaDefTotal, leaTotalOffFlag, leaTotalDefFlag, " & _
@@ -655,7 +655,7 @@ Friend Class frmKeeper
     '===================================================
     Private Sub UpdateAvail(ByVal lRow As Long)
         Dim cSQL As clsSQL
-        Dim rs As System.Data.OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader
         Try
             cSQL = New clsSQL
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports OleDb
 ''' <summary>
 ''' Tree of position, category and type nodes built from the default scoring list. Each node's Tag
 ''' is its level name followed by its code, and its icon index records whether scoring is set up.

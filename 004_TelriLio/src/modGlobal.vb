@@ -1,5 +1,5 @@
 Imports Globals.clsJS
-Imports System.Data.OleDb
+Imports OleDb
 Imports Globals.clsSQL
 Imports TelriLio.UI.PopupForms.MessageBox
 Imports Globals

@@ -1,6 +1,6 @@
 Option Explicit On
 Imports System.Data.SqlClient
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Windows.Forms
 Imports Globals.clsStructures
 Namespace Globals
