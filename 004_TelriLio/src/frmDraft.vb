@@ -157,7 +157,7 @@ studBallerStop:
         Dim clsSQL As New clsSQL
 
         If PPZMessageBox.Show("This will clear all prior rankings." & vbNewLine & vbNewLine & _
-                    "Do you wish to rank the players.", PPZMessageBoxStyle.OKCancel) = PPZMessageBoxResult.No Then Exit Sub
+                    "Do you wish to rank the players.", PPZMessageBoxStyle.OKCancel) = PPZMessageBoxResult.Cancel Then Exit Sub
 
         PrepDraft.Show(cDatabase, mlLeagueID, mbCanDraft, mbInSeason)
         If mbCanDraft Then PPZMessageBox.Show("Prep Draft completed successfully." & vbNewLine & vbNewLine & IIf(Not mbInSeason, "You many start the draft at anytime.", ""))

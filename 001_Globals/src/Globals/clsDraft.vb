@@ -386,8 +386,8 @@ Public Class clsDraft
         ReDim tTier.StartRange(dataTier.Tables(0).Rows.Count - 1)
         ReDim tTier.EndRange(dataTier.Tables(0).Rows.Count - 1)
         ReDim tTier.Points(dataTier.Tables(0).Rows.Count - 1)
-        ' lYear is still 0 here, so ScoreType and Code come from the first tier row. That one
-        ' ScoreType is passed to every season query below.
+        ' lYear is still 0 here, so ScoreType and Code come from the first tier row. The player
+        ' season queries below take that ScoreType, the team season queries that Code.
         tTier.ScoreType = dataTier.Tables(0).Rows(lYear).Item("scdType")
         tTier.Code = dataTier.Tables(0).Rows(lYear).Item("sctCode")
 
@@ -399,6 +399,7 @@ Public Class clsDraft
 
         If sPosition <> "DEF" Then
             For lYear = 0 To dataYear.Tables(0).Rows.Count - 1
+                dataStatsYear = Nothing
                 ' Player tiers are always looked up on the "yards" stat. If the query for a season
                 ' returns False, that season adds nothing and its decValues slot stays at 0.
                 ' dataStatsYear is refilled by each call.
@@ -432,8 +433,9 @@ Public Class clsDraft
 
         Else
             For lYear = 0 To dataYear.Tables(0).Rows.Count - 1
+                dataStatsYear = Nothing
                 ' For teams, lPlayerID holds the team ID passed from RankTeam.
-                If cSQL.F_TeamSeasonTierScoreValues(mcDB, dataStatsYear, lPlayerID, dataYear.Tables(0).Rows(lYear).Item("season"), tTier.ScoreType) Then
+                If cSQL.F_TeamSeasonTierScoreValues(mcDB, dataStatsYear, lPlayerID, dataYear.Tables(0).Rows(lYear).Item("season"), tTier.Code) Then
                     For l = 0 To dataStatsYear.Tables(0).Rows.Count - 1
                         ' Uses the same matching as the player branch, but on the DEF_VALUE
                         ' column; a null value counts as 0.
