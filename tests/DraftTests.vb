@@ -11,6 +11,26 @@ Public Class DraftTests
         Return CType(frm.frmCurrent, TelriLio.frmDraft)
     End Function
 
+    ''' <summary>The draft screen of a league whose draft has been prepared, as PREP DRAFT leaves it.</summary>
+    Private Function PreppedDraftScreen(ByVal sCode As String) As TelriLio.frmDraft
+        Dim frm As TelriLio.frmDraft = DraftScreen(sCode)
+        AnswerMessage("OK")
+        AnswerMessage("OK")
+        ClickButton(frm, "btnPrep")
+        Return frm
+    End Function
+
+    ''' <summary>Closes the draft screen as GetForm does when the user moves on, then the main window.</summary>
+    Private Sub Leave(ByVal frm As Form)
+        Dim parent As Form = frm.ParentForm
+        frm.Close()
+        parent.Close()
+    End Sub
+
+    Private Function Picks(ByVal lTeamID As Integer) As Integer
+        Return CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftTeamID = " & lTeamID & " AND dftDrafted = 'D'"))
+    End Function
+
     <Fact>
     Public Sub PrepDraftRanksThePlayersAndSetsTheDraftStatus()
         Dim frm As TelriLio.frmDraft = DraftScreen("DEMO")
@@ -26,7 +46,7 @@ Public Class DraftTests
         Assert.Equal("Y", Scalar("SELECT leaDraftStatus FROM league WHERE leaLeagueID = 1"))
         Assert.True(CInt(Scalar("SELECT COUNT(*) FROM totals WHERE totLeagueID = 1")) > 0)
         Assert.True(frm.btnStartDraft.Enabled)
-        frm.ParentForm.Close()
+        Leave(frm)
     End Sub
 
     <Fact>
@@ -41,5 +61,111 @@ Public Class DraftTests
         Assert.Equal(3.726, CDbl(Scalar("SELECT totOverall FROM totals WHERE totPlayerID = 1001 AND totType = 'P'")), 6)
         ' Team 1: flat 35 + 32 + 23 + 12 = 102; points-allowed tiers 0, 7, 11: 2.5.
         Assert.Equal(1.045, CDbl(Scalar("SELECT totOverall FROM totals WHERE totPlayerID = 1 AND totType = 'T'")), 6)
+    End Sub
+
+    <Fact>
+    Public Sub LiveDraftTakesPicksInOrderAndResumesAfterStop()
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
+        ClickButton(frm, "btnStartDraft")
+        Assert.Equal("STOP DRAFT", frm.btnStartDraft.Caption)
+        Assert.Equal(4, frm.tvTeam.Nodes(0).Nodes.Count)
+        Assert.Equal("Blitz Brigade", frm.tvTeam.Nodes(0).Nodes(0).Text)
+        Assert.Equal("BLITZ BRIGADE", frm.lblTeam.Text.ToUpper)
+        Assert.Equal("01:30", frm.lblTime.Text)
+
+        ClickTab(frm.tsTeam, 0)
+        Dim sFirst As String = frm.dgPlayer.Item(0, 1)
+        ClickCell(frm.dgPlayer, 0, 6)
+        Assert.Equal(1, Picks(3))
+        Assert.Equal(1, frm.tvTeam.Nodes(0).Nodes(0).Nodes.Count)
+        Assert.NotEqual(sFirst, frm.dgPlayer.Item(0, 1))
+        ' The Gridiron Ghosts' keeper counts as their pick, so the team with none is up next.
+        Assert.Equal("END ZONE EXPRESS", frm.lblTeam.Text)
+
+        ClickButton(frm, "btnStartDraft")
+        Assert.Equal("START DRAFT", frm.btnStartDraft.Caption)
+        Assert.Equal(4, CInt(Scalar("SELECT leaDraftPosition FROM league WHERE leaLeagueID = 1")))
+        WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
+        ClickButton(frm, "btnStartDraft")
+        Assert.Equal("END ZONE EXPRESS", frm.lblTeam.Text.ToUpper)
+        ClickTab(frm.tsTeam, 1)
+        ClickCell(frm.dgPlayer, 0, 6)
+        Assert.Equal(1, Picks(4))
+        Assert.Equal(1, CInt(Scalar("SELECT dftRound FROM draft WHERE dftTeamID = 4")))
+
+        AnswerMessage("OK")
+        ClickButton(frm, "btnStartDraft")
+        ClickButton(frm, "btnClearDraft")
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftDrafted = 'D'")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftDrafted = 'K'")))
+        Leave(frm)
+    End Sub
+
+    Private Function StartedDraft() As TelriLio.frmDraft
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
+        ClickButton(frm, "btnStartDraft")
+        Return frm
+    End Function
+
+    Private Sub Pick(ByVal frm As TelriLio.frmDraft, ByVal nTab As Integer)
+        ClickTab(frm.tsTeam, nTab)
+        ClickCell(frm.dgPlayer, 0, 6)
+    End Sub
+
+    <Fact>
+    Public Sub SnakeOrderTurnsAtTheEndsAndPositionLimitsHoldTheClock()
+        FreshDatabase()
+        TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft")
+        Dim frm As TelriLio.frmDraft = StartedDraft()
+        Dim order As New List(Of String)
+        For i As Integer = 1 To 8
+            order.Add(frm.lblTeam.Text.ToUpper)
+            Pick(frm, IIf(frm.lblTeam.Text.ToUpper = "BLITZ BRIGADE", 0, 1))
+        Next
+        Assert.Equal(New String() {"BLITZ BRIGADE", "GRIDIRON GHOSTS", "END ZONE EXPRESS", "SUNDAY SURGE",
+                                   "SUNDAY SURGE", "END ZONE EXPRESS", "GRIDIRON GHOSTS", "BLITZ BRIGADE"}, order.ToArray())
+        ' Round 3 opens with the Blitz Brigade again; DEMO allows two quarterbacks.
+        Dim shown As New List(Of String)
+        AnswerMessage("OK", shown)
+        Pick(frm, 0)
+        Assert.Equal("Only allowed to draft 2 quarterbacks.", shown(0))
+        Assert.Equal("BLITZ BRIGADE", frm.lblTeam.Text.ToUpper)
+        Assert.Equal(2, Picks(3))
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAPickFreesThePlayerAndPutsItsTeamBackOnTheClock()
+        Dim frm As TelriLio.frmDraft = StartedDraft()
+        Pick(frm, 0)
+        Dim node As TreeNode = frm.tvTeam.Nodes(0).Nodes(0).Nodes(0)
+        Dim lPlayer As Long = CLng(node.Tag.ToString.Substring(4))
+        frm.tvTeam.SelectedNode = node
+        Dim b As System.Drawing.Rectangle = node.Bounds
+        frm.GetType().GetMethod("tvTeam_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {frm.tvTeam, New MouseEventArgs(MouseButtons.Right, 1, b.X + 2, b.Y + 2, 0)})
+        frm.mnuDelete.PerformClick()
+        Assert.Equal(0, Picks(3))
+        Assert.Equal(0, frm.tvTeam.Nodes(0).Nodes(0).Nodes.Count)
+        Assert.Equal("BLITZ BRIGADE", frm.lblTeam.Text.ToUpper)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM team_player_draft WHERE tpdID = " & lPlayer)))
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub DraftClockCountsDownTurnsUnderAMinuteAndStopsAtZero()
+        Dim frm As TelriLio.frmDraft = StartedDraft()
+        Dim tick As Reflection.MethodInfo = frm.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        frm.lblTime.Text = "01:00"
+        tick.Invoke(frm, New Object() {Nothing, EventArgs.Empty})
+        Assert.Equal("00:59", frm.lblTime.Text)
+        Assert.Equal(1, frm.lblTime.ImageIndex)
+        frm.lblTime.Refresh()
+        frm.lblTime.Text = "00:00"
+        tick.Invoke(frm, New Object() {Nothing, EventArgs.Empty})
+        Assert.Equal("TIMES UP", frm.lblTime.Text)
+        Assert.False(frm.Timer1.Enabled)
+        Leave(frm)
     End Sub
 End Class

@@ -120,6 +120,24 @@ Friend Module TestSupport
         btn.GetType().GetMethod("Label1_MouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(btn, New Object() {Nothing, Nothing})
     End Sub
 
+    ''' <summary>A mouse click on a grid cell: down, click and up at the cell's centre.</summary>
+    Public Sub ClickCell(ByVal grid As DataGrid, ByVal row As Integer, ByVal col As Integer)
+        Dim r As System.Drawing.Rectangle = grid.GetCellBounds(row, col)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        XRaise(grid, "OnMouseDown", e)
+        XRaise(grid, "OnClick", EventArgs.Empty)
+        XRaise(grid, "OnMouseUp", e)
+    End Sub
+
+    ''' <summary>Clicks tab index of a PPZTabStrip.</summary>
+    Public Sub ClickTab(ByVal strip As Control, ByVal index As Integer)
+        XRaise(strip.Controls(index), "OnClick", EventArgs.Empty)
+    End Sub
+
+    Private Sub XRaise(ByVal c As Control, ByVal sMethod As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
     Private Iterator Function XAll(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls
             Yield c

@@ -213,6 +213,7 @@ Friend Class frmMockDraft
         End If
 
         dg.DataSource = oDSet.DefaultViewManager
+        dg.DataMember = oDSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dg.ParentRowsVisible = False
         dg.ReadOnly = True
         dg.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None
@@ -310,6 +311,7 @@ ErrorHandler:
         dgTeam.DataMember = oDSet.Tables(0).TableName
         NumTeamRows = oDSet.Tables(0).Rows.Count
         dgTeam.DataSource = oDSet.DefaultViewManager
+        dgTeam.DataMember = oDSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgTeam.ParentRowsVisible = False
         dgTeam.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None
 

@@ -132,6 +132,7 @@ Friend Class frmRankOrder
         dgPlayers.DataMember = cDS.Tables(0).TableName
         NumRows = cDS.Tables(0).Rows.Count
         dgPlayers.DataSource = cDS.DefaultViewManager
+        dgPlayers.DataMember = cDS.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayers.ParentRowsVisible = False
         dgPlayers.CaptionVisible = False
         dgPlayers.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None

@@ -377,6 +377,7 @@ studBallerStop:
             If clsSQL.F_SearchPlayers(cDatabase, oDataSet, bNoTeamReq, sSearch, sType) Then
                 dgPlayer.DataMember = oDataSet.Tables(0).TableName
                 dgPlayer.DataSource = oDataSet.DefaultViewManager
+                dgPlayer.DataMember = oDataSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
                 dgPlayer.ParentRowsVisible = False
                 dgPlayer.CaptionVisible = False
                 dgPlayer.ReadOnly = True
@@ -1175,6 +1176,7 @@ studBallerExit:
 
         dgPlayer.DataMember = oDataSet.Tables(0).TableName
         dgPlayer.DataSource = oDataSet.DefaultViewManager
+        dgPlayer.DataMember = oDataSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayer.ParentRowsVisible = False
         dgPlayer.CaptionVisible = False
         dgPlayer.ReadOnly = True
@@ -1182,7 +1184,7 @@ studBallerExit:
 
         SetupPlayerGrid()
 
-        If dgPlayer.CurrentRowIndex >= 0 Then
+        If dgPlayer.CurrentRowIndex >= 0 And oDataSet.Tables(0).Rows.Count > 0 Then ' Mono keeps row 0 current in an empty list.
             dgPlayer.Select(dgPlayer.CurrentRowIndex)
             dgProjected.Visible = True
             lblStat.Visible = True
@@ -1459,7 +1461,7 @@ studBallerStop:
         If Not clsSQL.D_TeamPlayerDraft(cDatabase, lPlayerID, sType) Then GoTo studBallerGet
         If Not clsSQL.D_DraftPlayer(cDatabase, mlLeagueID, lPlayerID, sType) Then GoTo studBallerGet
         ' The node is removed only after both deletes succeed.
-        tvTeam.Nodes.Remove(mtvNode)
+        mtvNode.Remove() ' Mono's TreeView.Nodes.Remove finds only the root's own nodes.
         GetPlayers(mlIndex)
         ' A delete can change which team has the fewest picks, so the clock is recomputed outside
         ' the season.

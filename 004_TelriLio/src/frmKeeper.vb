@@ -304,6 +304,7 @@ Friend Class frmKeeper
         NumPlayers = rs.Tables(0).Rows.Count
         rs.Tables(0).Columns("chkState").DefaultValue = False
         dgPlayer.DataSource = rs.DefaultViewManager
+        dgPlayer.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayer.ParentRowsVisible = False
         dgPlayer.ReadOnly = False
         dgPlayer.CaptionVisible = False
@@ -413,6 +414,7 @@ Friend Class frmKeeper
         dgAvail.DataMember = rs.Tables(0).TableName
         NumRows = rs.Tables(0).Rows.Count
         dgAvail.DataSource = rs.DefaultViewManager
+        dgAvail.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgAvail.ParentRowsVisible = False
         dgAvail.CaptionVisible = False
         dgAvail.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
@@ -564,6 +566,7 @@ Friend Class frmKeeper
         If cSQL.F_TeamANDLeague(cDatabase, rs, "teaID, teaName, teaOwner", mlLeagueID) Then
             dgTeam.DataMember = rs.Tables(0).TableName
             dgTeam.DataSource = rs.DefaultViewManager
+            dgTeam.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgTeam.ParentRowsVisible = False
             dgTeam.CaptionVisible = False
             dgTeam.ReadOnly = True

@@ -78,6 +78,7 @@ Module modGlobal
         frm1.Left = CONTROLLEFT
         frm1.Top = CONTROLTOP
         frm1.Show()
+        frm1.Location = New System.Drawing.Point(CONTROLLEFT, CONTROLTOP) ' Mono places an MDI child by cascade as it shows.
     End Sub
 
     ''' <summary>

@@ -483,6 +483,7 @@ Public Class clsDraft
             ' and the default columns are shown instead.
             dgYearly.DataMember = dtStats.Tables(0).TableName
             dgYearly.DataSource = dtStats.DefaultViewManager
+            dgYearly.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgYearly.ParentRowsVisible = False
             dgYearly.CaptionVisible = False
             dgYearly.ReadOnly = True
@@ -986,6 +987,7 @@ Public Class clsDraft
         If bFound Then
             dgProjected.DataMember = dtStats.Tables(0).TableName
             dgProjected.DataSource = dtStats.DefaultViewManager
+            dgProjected.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected.ParentRowsVisible = False
             dgProjected.CaptionVisible = False
             dgProjected.ReadOnly = True
@@ -994,6 +996,7 @@ Public Class clsDraft
             ' CurrencyManager, so their current rows stay together.
             dgProjected2.DataMember = dtStats.Tables(0).TableName
             dgProjected2.DataSource = dtStats.DefaultViewManager
+            dgProjected2.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected2.ParentRowsVisible = False
             dgProjected2.CaptionVisible = False
             dgProjected2.ReadOnly = True
@@ -1532,6 +1535,7 @@ Public Class clsDraft
         If bFound Then
             dgProjected.DataMember = dtStats.Tables(0).TableName
             dgProjected.DataSource = dtStats.DefaultViewManager
+            dgProjected.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected.ParentRowsVisible = False
             dgProjected.CaptionVisible = False
             dgProjected.ReadOnly = True
