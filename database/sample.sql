@@ -1,8 +1,8 @@
 -- Sample data: an invented league of six pro teams, their players and four seasons.
 -- 2023 to 2025 are played (four weeks each, weeks 2 to 4 with two teams on their bye);
--- 2026 is the coming season: schedule without scores, rosters, projections. Generated, then
--- kept as plain INSERTs. Two sample leagues: code DEMO (team defenses) and code IDP
--- (individual defensive players). Player ids start at 1001, team ids are 1 to 6.
+-- 2026 is the coming season: schedule without scores, rosters, projections.
+-- Two sample leagues: code DEMO (team defenses) and code IDP (individual defensive players).
+-- Player ids start at 1001, team ids are 1 to 6. Written by gen_sample.py (python3 gen_sample.py > sample.sql).
 
 -- Seasons, pro teams, bye weeks
 INSERT INTO season (season) VALUES
@@ -57,7 +57,7 @@ INSERT INTO player (player_id, first_name, last_name, birth_date, birth_city, bi
 (1010, 'Caspian', 'Jasperly', '1998-07-07 00:00:00', 'Stonewall', 'LA', 'Cedar Plains University'),
 (1011, 'Dashiell', 'Kelvane', '2001-11-22 00:00:00', 'Sunnyvale Heights', 'CA', 'Riverbend State'),
 (1012, 'Ezra', 'Lundquist', '2000-02-24 00:00:00', 'Maple Grove', 'MN', 'Cedar Plains University'),
-(1013, 'Fenwick', 'Morrowind', '1998-02-10 00:00:00', 'Pinecrest', 'FL', 'Sandstone University'),
+(1013, 'Fenwick', 'Morrowell', '1998-02-10 00:00:00', 'Pinecrest', 'FL', 'Sandstone University'),
 (1014, 'Gideon', 'Northcote', '1996-07-24 00:00:00', 'Stonewall', 'LA', 'Highmoor College'),
 (1015, 'Hollis', 'Ostervale', '2000-08-23 00:00:00', 'Oak Harbor', 'WA', 'Cedar Plains University'),
 (1016, 'Idris', 'Pellington', '1998-04-20 00:00:00', 'Sunnyvale Heights', 'CA', 'Cedar Plains University'),
@@ -70,7 +70,7 @@ INSERT INTO player (player_id, first_name, last_name, birth_date, birth_city, bi
 (1023, 'Percival', 'Wickersham', '2000-05-13 00:00:00', 'Brookfield', 'OH', 'Cedar Plains University'),
 (1024, 'Quincy', 'Yarrowby', '2002-03-01 00:00:00', 'Millbrook', 'GA', 'Cedar Plains University'),
 (1025, 'Rafferty', 'Abernott', '1995-11-09 00:00:00', 'Bluffton', 'SC', 'Riverbend State'),
-(1026, 'Soren', 'Blackwater', '2000-03-10 00:00:00', 'Maple Grove', 'MN', 'Granite Falls Tech'),
+(1026, 'Soren', 'Blackmere', '2000-03-10 00:00:00', 'Maple Grove', 'MN', 'Granite Falls Tech'),
 (1027, 'Tiberius', 'Coldharbor', '1994-11-15 00:00:00', 'Millbrook', 'GA', 'Riverbend State'),
 (1028, 'Ulrich', 'Dunwoody', '1996-02-03 00:00:00', 'Fairhaven', 'MA', 'Sandstone University'),
 (1029, 'Vaughn', 'Eastbrook', '1995-09-20 00:00:00', 'Clearwater Springs', 'TX', 'Sandstone University'),
@@ -117,7 +117,7 @@ INSERT INTO player (player_id, first_name, last_name, birth_date, birth_city, bi
 (1070, 'Radley', 'Vexley', '1998-02-28 00:00:00', 'Bluffton', 'SC', 'Granite Falls Tech'),
 (1071, 'Severin', 'Windermere', '1995-01-13 00:00:00', 'Bluffton', 'SC', 'Western Prairie University'),
 (1072, 'Thorne', 'Yateley', '1996-03-26 00:00:00', 'Stonewall', 'LA', 'Riverbend State'),
-(1073, 'Uriel', 'Zellweger', '1995-02-13 00:00:00', 'Fairhaven', 'MA', 'Cedar Plains University'),
+(1073, 'Uriel', 'Zellmark', '1995-02-13 00:00:00', 'Fairhaven', 'MA', 'Cedar Plains University'),
 (1074, 'Valen', 'Amberton', '1998-05-18 00:00:00', 'Clearwater Springs', 'TX', 'Highmoor College'),
 (1075, 'Wendell', 'Brackwell', '2002-12-27 00:00:00', 'Sunnyvale Heights', 'CA', 'Eastlake College');
 INSERT INTO roster (roster_id, team_id, season) VALUES
@@ -1810,11 +1810,11 @@ INSERT INTO player_news (news_id, player_id, team_id, news_date, news, advise) V
 (3, 1003, 1, '2026-08-22 11:05:00', 'Rookie Emrys Caldermoor impressed in camp and may earn third-down work.', 'Sleeper'),
 (4, 1017, 2, '2026-08-21 14:30:00', 'Jarrah Quenby has settled in with the Lumberjacks after his move from Lakeport.', 'Monitor'),
 (5, 1027, 3, '2026-08-20 10:00:00', 'Tiberius Coldharbor is nursing a sore hamstring but practiced on a limited basis.', 'Monitor'),
-(6, 1026, 3, '2026-08-19 16:20:00', 'Soren Blackwater won the starting job in Red Mesa.', 'Draft with confidence'),
+(6, 1026, 3, '2026-08-19 16:20:00', 'Soren Blackmere won the starting job in Red Mesa.', 'Draft with confidence'),
 (7, 1038, 3, '2026-08-18 13:45:00', 'Rookie Eamon Nettlefold is still learning the playbook.', 'Wait'),
 (8, 1057, 5, '2026-08-17 15:10:00', 'Dunstan Ivybridge has been the most accurate kicker in camp.', 'Late round value'),
 (9, 1067, 6, '2026-08-16 12:00:00', 'Nolan Stonebridge returned to practice after a sprained ankle.', 'Monitor'),
-(10, 1073, 6, '2026-08-15 09:50:00', 'Uriel Zellweger signed a contract extension with Summit Bay.', 'No change');
+(10, 1073, 6, '2026-08-15 09:50:00', 'Uriel Zellmark signed a contract extension with Summit Bay.', 'No change');
 INSERT INTO player_injury (injury_id, player_id, team_id, injury_date, injury_info, status, game_for_status_date, game_for_status_week) VALUES
 (1, 1027, 3, '2026-08-20 00:00:00', 'Hamstring', 'Questionable', '2026-09-13 16:25:00', 1),
 (2, 1067, 6, '2026-08-12 00:00:00', 'Ankle sprain', 'Probable', '2026-09-13 13:00:00', 1),
