@@ -85,7 +85,9 @@ Friend Module TestSupport
         End If
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.GetType().Name = s_Pending.Peek().Key Then
-                s_Pending.Dequeue().Value.Invoke(f)
+                ' Run after this tick: Mono fires no tick while one runs, so an answer that opens
+                ' another dialog would leave that one unanswered.
+                f.BeginInvoke(s_Pending.Dequeue().Value, New Object() {f})
                 Exit Sub
             End If
         Next
