@@ -58,6 +58,110 @@ Public Class SessionTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub AboutShowsTheStatFilesVersionAndDate()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        Dim sText As String = Nothing
+        WhenShown("frmAbout", Sub(f)
+                                  sText = FindControl(f, "lblVersion").Text
+                                  ClickButton(f, "btnOK")
+                              End Sub)
+        XClickMenu(frm, "mnuItem9")
+        Assert.Equal("TelriLio Version " & TelriLio.PPZApplication.ProductVersion & vbCrLf & "Stat Version 350 as of " & CStr(#8/1/2026#), sText)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub WithoutTheHandheldsRegistryValueThePdaMenuSaysSo()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        Dim shown As New List(Of String)
+        Registry.LocalMachine.CreateSubKey("Software\TelriLio").DeleteValue("PDAsetup", False)
+        AnswerMessage("OK", shown)
+        XClickMenu(frm, "mnuItem10")
+        Assert.Equal("The PDA application is not installed." & vbCrLf & "Please download the application from www.pda-app.example", shown.Single())
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StatUpdatesAreRefusedInTheDemoVersion()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        Dim shown As New List(Of String)
+        AnswerMessage("OK", shown)
+        XClickMenu(frm, "mnuItem11")
+        Assert.Equal("Stat updates are not allowed in the demo version.", shown.Single())
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub HelpHandsTheHelpFileToTheViewer()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        Dim sHelp As String = Path.Combine(TelriLio.PPZApplication.StartupPath, "TELRILIOHELP.CHM")
+        File.Delete(sHelp)
+        ' Mono starts the viewer that MONO_HELP_VIEWER names with the file; touch only marks it.
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", "touch")
+        Try
+            XClickMenu(frm, "mnuItem12")
+            For i As Integer = 1 To 50
+                If File.Exists(sHelp) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(File.Exists(sHelp))
+        Finally
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
+            File.Delete(sHelp)
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LogOutFromTheHomeScreenAsksAndShowsTheLoginScreen()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        Dim home As Form = frm.frmCurrent
+        Dim shown As New List(Of String)
+        ' Declined: the session stays.
+        AnswerMessage("NO", shown)
+        XCloseButton(FindControl(home, "btnClose"))
+        Assert.Same(home, frm.frmCurrent)
+        Assert.True(TelriLio.modGlobal.mbLoggedIn)
+
+        AnswerMessage("YES", shown)
+        XCloseButton(FindControl(home, "btnClose"))
+        Assert.IsType(Of TelriLio.frmLogin)(frm.frmCurrent)
+        Assert.False(TelriLio.modGlobal.mbLoggedIn)
+        Assert.Equal(0, TelriLio.modGlobal.mlLeagueID)
+        Assert.Equal(New String() {"Are you sure you want to logout?", "Are you sure you want to logout?"}, shown.ToArray())
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksThenClosesTheDatabaseAndTheMainWindow()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = OpenParent()
+        Dim shown As New List(Of String)
+        AnswerMessage("NO", shown)
+        XCloseButton(frm.btnEnd)
+        Assert.True(frm.Visible)
+        Assert.True(TelriLio.modGlobal.cDatabase.IsDBOpen)
+
+        AnswerMessage("YES", shown)
+        XCloseButton(frm.btnEnd)
+        Assert.False(frm.Visible)
+        Assert.False(TelriLio.modGlobal.cDatabase.IsDBOpen)
+        Assert.Equal("Are you sure you want to exit?", shown(1))
+    End Sub
+
+    ''' <summary>A PPZCloseButton clicked as the mouse does: its picture's mouse-up.</summary>
+    Private Sub XCloseButton(ByVal btn As Control)
+        btn.GetType().GetMethod("PictureBox1_MouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(btn, New Object() {Nothing, Nothing})
+        Application.DoEvents()
+        Assert.True(AllAnswered())
+    End Sub
+
     ''' <summary>Opens the menu from imgMenu, as a click does, and clicks one of its buttons.</summary>
     Private Sub XClickMenu(ByVal frm As TelriLio.frmParent, ByVal sButton As String)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.imgMenu, New Object() {EventArgs.Empty})
