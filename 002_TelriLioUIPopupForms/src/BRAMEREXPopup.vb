@@ -15,6 +15,14 @@ Public Class PPZPopup
     End Sub
 
     ''' <summary>
+    ''' The popups end ShowDialog with Hide. Mono then leaves the other forms disabled (and deaf to
+    ''' Close) unless the dialog ends through its DialogResult, so a hidden modal popup sets it.
+    ''' </summary>
+    Private Sub PPZPopup_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible AndAlso Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+    End Sub
+
+    ''' <summary>
     ''' Each pass applies at most one minimum-size correction. Setting Width or Height raises
     ''' Resize again, so layout runs only once the size passes every test. The effective minimum
     ''' is 211 wide (45 + 166) and 86 high (45 + 41).
