@@ -49,8 +49,9 @@ CREATE TABLE pcreg (
 -- the code then reads the flags and counts without null checks, so they all have defaults.
 CREATE TABLE league (
     leaLeagueID       INTEGER PRIMARY KEY,
-    leaName           TEXT NOT NULL,
-    leaCode           TEXT NOT NULL,
+    -- Jet compares text without case: logging in by code and the duplicate checks rely on it.
+    leaName           TEXT NOT NULL COLLATE NOCASE,
+    leaCode           TEXT NOT NULL COLLATE NOCASE,
     leaCommissioner   TEXT,
     leaNumTeams       INTEGER NOT NULL DEFAULT 0,
     -- 1899-12-31 is the code's "no date set" (frmLeagueSetup). DATETIME, because the code formats
@@ -134,7 +135,7 @@ END;
 CREATE TABLE leagueteam (
     teaID        INTEGER PRIMARY KEY AUTOINCREMENT,
     teaLeagueID  INTEGER NOT NULL,
-    teaName      TEXT NOT NULL,
+    teaName      TEXT NOT NULL COLLATE NOCASE,
     teaOwner     TEXT,
     teaPhone     TEXT,
     teaEmail     TEXT,

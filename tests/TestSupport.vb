@@ -85,7 +85,9 @@ Friend Module TestSupport
         End If
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.GetType().Name = s_Pending.Peek().Key Then
-                s_Pending.Dequeue().Value.Invoke(f)
+                ' Posted, not run here: Mono fires no tick while a tick is running, so a dialog
+                ' that the answer opens could not be answered from inside it.
+                f.BeginInvoke(s_Pending.Dequeue().Value, f)
                 Exit Sub
             End If
         Next
