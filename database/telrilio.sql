@@ -100,6 +100,10 @@ CREATE TABLE league (
 -- back (FormatException). This puts such a month/day/year value back into ISO form.
 CREATE TRIGGER league_dates_iso AFTER UPDATE OF leaDraftDay, leaDraftTimeLmt ON league
 BEGIN
+    -- A time on Jet's day zero prints as the time alone (CStr of 1899-12-30 00:01:30 is '00:01:30');
+    -- Jet stores it as that day and time, so it gets the day back.
+    UPDATE league SET leaDraftTimeLmt = '1899-12-30 ' || leaDraftTimeLmt
+    WHERE leaLeagueID = NEW.leaLeagueID AND leaDraftTimeLmt NOT LIKE '%/%' AND leaDraftTimeLmt NOT LIKE '%-%';
     UPDATE league SET leaDraftDay =
         printf('%04d-%02d-%02d',
             substr(substr(leaDraftDay, instr(leaDraftDay, '/') + 1), instr(substr(leaDraftDay, instr(leaDraftDay, '/') + 1), '/') + 1, 4),

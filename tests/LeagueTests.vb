@@ -93,4 +93,87 @@ Public Class LeagueTests
         Assert.IsType(Of TelriLio.frmLogin)(frm.frmCurrent)
         frm.Close()
     End Sub
+
+    ' Job 6
+    <Fact>
+    Public Sub LeagueSetupShowsTheSettingsAndUpdateStoresThem()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmLeagueSetup")
+        Dim frmL As TelriLio.frmLeagueSetup = CType(frm.frmCurrent, TelriLio.frmLeagueSetup)
+        Assert.Equal("Sample Team Defense League", frmL.txtLeagueName.Text)
+        Assert.Equal("Pat Example", frmL.txtCommissioner.Text)
+        Assert.Equal("01:30", frmL.dtpTime.Text)
+        Assert.Equal(New Date(2026, 9, 5), frmL.mvDraft.SelectionStart)
+        Assert.True(frmL.optTeamDef.Checked)
+
+        frmL.txtCommissioner.Text = "LEE"
+        frmL.txtRounds.Text = "14"
+        frmL.optSeq.Checked = True
+        frmL.mvDraft.SetDate(New Date(2026, 9, 12))
+        ClickButton(frmL, "UPDATE")
+        Assert.Equal("LEE", Scalar("SELECT leaCommissioner FROM league WHERE leaCode = 'DEMO'"))
+        Assert.Equal(14L, Scalar("SELECT leaRounds FROM league WHERE leaCode = 'DEMO'"))
+        Assert.Equal("N", Scalar("SELECT leaSnake FROM league WHERE leaCode = 'DEMO'"))
+        Assert.Equal(New Date(2026, 9, 12), Scalar("SELECT leaDraftDay FROM league WHERE leaCode = 'DEMO'"))
+        Assert.Equal("1899-12-30 00:01:30", CDate(Scalar("SELECT leaDraftTimeLmt FROM league WHERE leaCode = 'DEMO'")).ToString("yyyy-MM-dd HH:mm:ss"))
+        frm.Close()
+    End Sub
+    <Fact>
+    Public Sub LeagueSetupOptionsDecideWhichTotalsUpdateWrites()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmLeagueSetup")
+        Dim frmL As TelriLio.frmLeagueSetup = CType(frm.frmCurrent, TelriLio.frmLeagueSetup)
+        ' From team defense and per-position offense to defensive players and one offense total.
+        frmL.optPlayerDef.Checked = True
+        Assert.True(frmL.txtTotalLB.Enabled)
+        frmL.txtTotalLB.Text = "3"
+        frmL.txtStartLB.Text = "1"
+        frmL.optOffTotal.Checked = True
+        Assert.False(frmL.txtTotalQB.Enabled)
+        frmL.txtOffTotal.Text = "15"
+        ClickButton(frmL, "UPDATE")
+        Dim ds As DataSet = Nothing
+        Assert.True(TelriLio.modGlobal.cDatabase.FillData(ds, "SELECT leaTotalDefFlag, leaTeamDefFlag, leaTotalDEF, leaStartDEF, leaTotalLB, leaStartLB, leaDefTotal, " &
+                                                             "leaTotalOffFlag, leaOffTotal, leaTotalQB FROM league WHERE leaCode = 'DEMO'"))
+        Assert.Equal(New Object() {"S", "N", 0L, 0L, 3L, 1L, 3L, "T", 15L, 0L}, ds.Tables(0).Rows(0).ItemArray)
+        Assert.True(frmL.optPlayerDef.Checked)
+        Assert.True(frmL.optOffTotal.Checked)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DraftOrderIsDrawnMovedAndStoredOnOK()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmLeagueSetup")
+        Dim drawn As New List(Of Long)
+        WhenShown("frmOrder", Sub(f)
+                                  ClickButton(f, "RANDOMIZE")
+                                  drawn.AddRange(XOrder("N"))
+                                  Dim dg As DataGrid = CType(FindControl(f, "dgOrder"), DataGrid)
+                                  dg.CurrentRowIndex = 0
+                                  XClickArrow(FindControl(f, "udDown"))
+                                  Assert.Equal(1, dg.CurrentRowIndex)
+                                  XClickArrow(FindControl(f, "udDown"))
+                                  ClickButton(f, "OK")
+                              End Sub)
+        ClickButton(frm.frmCurrent, "SET DRAFT ORDER")
+        Assert.Equal({drawn(1), drawn(2), drawn(0), drawn(3)}, XOrder("Y"))
+        Assert.Equal(4L, Scalar("SELECT COUNT(*) FROM draftorder WHERE dftLeagueID = 1"))
+        frm.Close()
+    End Sub
+
+    ''' <summary>The league's real draft order, by team id, of the rows with this committed flag.</summary>
+    Private Function XOrder(ByVal sCommitted As String) As List(Of Long)
+        Dim ds As DataSet = Nothing
+        Assert.True(TelriLio.modGlobal.cDatabase.FillData(ds, "SELECT dftTeamID FROM draftorder WHERE dftLeagueID = 1 AND dftType = 'R' " &
+                                                             "AND dftIsCommitted = '" & sCommitted & "' ORDER BY dftOrder"))
+        Return ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CLng(r(0))).ToList()
+    End Function
+
+    Private Sub XClickArrow(ByVal arrow As Control)
+        arrow.GetType().GetMethod("Label2_MouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(arrow, New Object() {Nothing, Nothing})
+    End Sub
 End Class

@@ -323,6 +323,8 @@ Partial Friend Class frmOrder
         If cSQL.F_DraftOrder(mcDB, oData, CLng(mlLeague), CStr(IIf(mbIsReal, "R", "M"))) = False Then
             'Nothing to show
         Else
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgOrder.DataSource = Nothing
             Me.dgOrder.DataMember = oData.Tables(0).TableName
             NumOrderRows = oData.Tables(0).Rows.Count
             dgOrder.DataSource = oData.DefaultViewManager

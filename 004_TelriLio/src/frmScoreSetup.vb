@@ -776,6 +776,8 @@ SkipOut2:
 
         If clsPick.F_ScoreTier(cDatabase, dtsSQLResults, sPartialSQL, CType(mlLeagueID, Long), sValue.Substring(4)) = True Then
 
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dg.DataSource = Nothing
             dg.DataMember = dtsSQLResults.Tables(0).TableName
             NumRows = dtsSQLResults.Tables(0).Rows.Count()
             dg.DataSource = dtsSQLResults.DefaultViewManager

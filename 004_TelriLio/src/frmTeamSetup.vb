@@ -245,6 +245,8 @@ Friend Class frmTeamSetup
 
         If mcSQL.F_TeamANDLeague(cDatabase, ds, strFields, mlLeagueID) Then
             ' DataMember must be set here, because SetupGrid uses it as the style's mapping name.
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgTeam.DataSource = Nothing
             dgTeam.DataMember = ds.Tables(0).TableName
             dgTeam.DataSource = ds.DefaultViewManager
             dgTeam.ParentRowsVisible = False 'turn off "Records" link
