@@ -165,6 +165,75 @@ Public Class LeagueTests
         frm.Close()
     End Sub
 
+    ' Job 7
+    <Fact>
+    Public Sub TeamSetupAddsUpdatesDeletesAndResetsTeams()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmTeamSetup")
+        Dim frmT As TelriLio.frmTeamSetup = CType(frm.frmCurrent, TelriLio.frmTeamSetup)
+        frmT.txtTeamName.Text = "MONDAY MARAUDERS"
+        frmT.txtOwner.Text = "SAM"
+        frmT.txtFeePaid.Text = "10"
+        ClickButton(frmT, "ADD")
+        Assert.Equal("SAM", Scalar("SELECT teaOwner FROM leagueteam WHERE teaLeagueID = 1 AND teaName = 'MONDAY MARAUDERS'"))
+        Assert.Equal(5, XGridRows(frmT.dgTeam))
+
+        frmT.txtOwner.Text = "SAM B"
+        ClickButton(frmT, "UPDATE")
+        Assert.Equal("SAM B", Scalar("SELECT teaOwner FROM leagueteam WHERE teaName = 'MONDAY MARAUDERS'"))
+
+        ' A double-click on a row makes that team the one to update or delete.
+        frmT.dgTeam.CurrentRowIndex = 1
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmT.dgTeam, New Object() {EventArgs.Empty})
+        Assert.Equal("Sunday Surge", frmT.txtTeamName.Text)
+        AnswerMessage("YES", m_Shown)
+        ClickButton(frmT, "DELETE")
+        Assert.Equal("Are you sure you want to delete team Sunday Surge", m_Shown.Single())
+        Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM leagueteam WHERE teaName = 'Sunday Surge'"))
+        Assert.Equal("", frmT.txtTeamName.Text)
+        Assert.Equal(4, XGridRows(frmT.dgTeam))
+
+        frmT.txtTeamName.Text = "X"
+        ClickButton(frmT, "RESET")
+        Assert.Equal("", frmT.txtTeamName.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TeamSetupRefusesEmptyAndDuplicateNamesAndKeepsATeamOnNo()
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmTeamSetup")
+        Dim frmT As TelriLio.frmTeamSetup = CType(frm.frmCurrent, TelriLio.frmTeamSetup)
+        AnswerMessage("OK", m_Shown)
+        ClickButton(frmT, "ADD")
+        ' Jet finds the sample team typed in capitals.
+        frmT.txtTeamName.Text = "GRIDIRON GHOSTS"
+        AnswerMessage("OK", m_Shown)
+        ClickButton(frmT, "ADD")
+        AnswerMessage("OK", m_Shown)
+        ClickButton(frmT, "UPDATE")
+        AnswerMessage("OK", m_Shown)
+        ClickButton(frmT, "DELETE")
+        Assert.Equal({"Must enter a team name", "Cannot enter a team with the same name.",
+                      "Must have an existing team to update." & vbNewLine & "Please select a league from the list below.",
+                      "Please select a team to delete."}, m_Shown)
+        Assert.Equal(4L, Scalar("SELECT COUNT(*) FROM leagueteam WHERE teaLeagueID = 1"))
+
+        frmT.dgTeam.CurrentRowIndex = 0
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmT.dgTeam, New Object() {EventArgs.Empty})
+        AnswerMessage("NO")
+        ClickButton(frmT, "DELETE")
+        Assert.Equal(4L, Scalar("SELECT COUNT(*) FROM leagueteam WHERE teaLeagueID = 1"))
+        Assert.Equal("Gridiron Ghosts", frmT.txtTeamName.Text)
+        frm.Close()
+    End Sub
+
+    Private Function XGridRows(ByVal dg As DataGrid) As Integer
+        Return CType(dg.DataSource, DataViewManager).DataSet.Tables(0).Rows.Count
+    End Function
+
     ''' <summary>The league's real draft order, by team id, of the rows with this committed flag.</summary>
     Private Function XOrder(ByVal sCommitted As String) As List(Of Long)
         Dim ds As DataSet = Nothing
