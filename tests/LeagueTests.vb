@@ -230,6 +230,114 @@ Public Class LeagueTests
         frm.Close()
     End Sub
 
+    ' Job 8
+    <Fact>
+    Public Sub ScoreSetupShowsTheTreeAndStoresFlatRules()
+        Dim frmS As TelriLio.frmScoreSetup = XScoreSetup()
+        ' Passing TD is scored, rushing TD is not, so the tight end's touchdowns are partial.
+        Dim nde As TreeNode = XNode(frmS.treeSystem, "TIGHT END", "TOUCHDOWNS", "RUSHING TD")
+        Assert.Equal({0, 2, 2}, {nde.ImageIndex, nde.Parent.ImageIndex, nde.Parent.Parent.ImageIndex})
+        frmS.treeSystem.SelectedNode = XNode(frmS.treeSystem, "QUARTERBACK", "TOUCHDOWNS", "PASSING TD")
+        Assert.Equal("4", frmS.txtPoints.Text)
+
+        frmS.treeSystem.SelectedNode = nde
+        Assert.True(frmS.fraPoints.Visible)
+        frmS.txtPoints.Text = "6"
+        ClickButton(frmS, "APPLY")
+        frmS.txtPoints.Text = "5"
+        ClickButton(frmS, "APPLY")
+        Assert.Equal(5L, Scalar("SELECT SUM(scfPoints) FROM ScoreFlat WHERE scfLeagueID = 1 AND scfCode = 'TERUTD'"))
+        Assert.Equal({1, 1}, {nde.ImageIndex, nde.Parent.ImageIndex})
+
+        AnswerMessage("YES", m_Shown)
+        ClickButton(frmS, "DELETE")
+        Assert.Equal("Are you sure that you want to delete selected items?", m_Shown.Single())
+        Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM ScoreFlat WHERE scfLeagueID = 1 AND scfCode = 'TERUTD'"))
+        Assert.Equal({0, 2}, {nde.ImageIndex, nde.Parent.ImageIndex})
+        frmS.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ScoreSetupStoresTiersAndDeletesThemByButtonMenuAndAll()
+        Dim frmS As TelriLio.frmScoreSetup = XScoreSetup()
+        Dim nde As TreeNode = XNode(frmS.treeSystem, "TIGHT END", "YARDS", "RUSHING YARDS")
+        frmS.treeSystem.SelectedNode = nde
+        Assert.True(frmS.fraTiers.Visible)
+        Dim tbl As DataTable = CType(frmS.dg.DataSource, DataViewManager).DataSet.Tables(0)
+        tbl.Rows.Add(50, 99, 1)
+        tbl.Rows.Add(100, 149, 2)
+        tbl.Rows.Add(150, 999, 3)
+        ClickButton(frmS, "ADD")
+        Assert.Equal(3L, XTiers("TERUY"))
+        Assert.Equal(1, nde.ImageIndex)
+
+        ' The DELETE button of the first row, then the context menu's delete on the row clicked
+        ' with the right button.
+        XClickCell(frmS.dg, 0, 5, MouseButtons.Left)
+        Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM ScoreTier WHERE sctCode = 'TERUY' AND sctStart = 50"))
+        XClickCell(frmS.dg, 1, 0, MouseButtons.Right)
+        frmS.mnuDelete.PerformClick()
+        Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM ScoreTier WHERE sctCode = 'TERUY' AND sctStart = 150"))
+        Assert.Equal(1L, XTiers("TERUY"))
+
+        AnswerMessage("CANCEL")
+        frmS.mnuDeleteAll.PerformClick()
+        Assert.Equal(1L, XTiers("TERUY"))
+        AnswerMessage("OK", m_Shown)
+        frmS.mnuDeleteAll.PerformClick()
+        Assert.Equal("Are you sure you want to delete all records for this scoring type", m_Shown.Single())
+        Assert.Equal(0L, XTiers("TERUY"))
+        Assert.Equal(0, nde.ImageIndex)
+        frmS.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChangingTheScoringFormatDeletesTheOldRulesOnlyWhenConfirmed()
+        Dim frmS As TelriLio.frmScoreSetup = XScoreSetup()
+        ' Rushing yards of a running back are scored by tiers (and flat).
+        frmS.treeSystem.SelectedNode = XNode(frmS.treeSystem, "RUNNING BACK", "YARDS", "RUSHING YARDS")
+        Assert.True(frmS.fraTiers.Visible)
+        AnswerMessage("CANCEL", m_Shown)
+        ClickButton(frmS, "FLAT RATE")
+        Assert.Equal(2L, XTiers("RBRUY"))
+        Assert.True(frmS.fraTiers.Visible)
+        AnswerMessage("OK", m_Shown)
+        ClickButton(frmS, "FLAT RATE")
+        Assert.Equal(0L, XTiers("RBRUY"))
+        Assert.True(frmS.fraPoints.Visible)
+        Assert.True(frmS.txtPer.Visible)
+        Assert.Equal({"Changing scoring formats deletes all records for this scoring type",
+                      "Changing scoring formats deletes all records for this scoring type"}, m_Shown)
+        frmS.ParentForm.Close()
+    End Sub
+
+    Private Function XScoreSetup() As TelriLio.frmScoreSetup
+        FreshDatabase()
+        Dim frm As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(frm, "frmScoreSetup")
+        Return CType(frm.frmCurrent, TelriLio.frmScoreSetup)
+    End Function
+
+    Private Function XNode(ByVal tree As TreeView, ByVal ParamArray sPath() As String) As TreeNode
+        Dim nde As TreeNode = tree.Nodes(0)
+        For Each sText As String In sPath
+            nde = nde.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = sText)
+        Next
+        Return nde
+    End Function
+
+    Private Function XTiers(ByVal sCode As String) As Long
+        Return CLng(Scalar("SELECT COUNT(*) FROM ScoreTier WHERE sctLeagueID = 1 AND sctCode = '" & sCode & "'"))
+    End Function
+
+    ''' <summary>Presses and releases the mouse button on the middle of a grid cell.</summary>
+    Private Sub XClickCell(ByVal dg As DataGrid, ByVal iRow As Integer, ByVal iCol As Integer, ByVal button As MouseButtons)
+        Dim r As System.Drawing.Rectangle = dg.GetCellBounds(iRow, iCol)
+        Dim e As New MouseEventArgs(button, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        GetType(DataGrid).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dg, New Object() {e})
+        GetType(DataGrid).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dg, New Object() {e})
+    End Sub
+
     Private Function XGridRows(ByVal dg As DataGrid) As Integer
         Return CType(dg.DataSource, DataViewManager).DataSet.Tables(0).Rows.Count
     End Function

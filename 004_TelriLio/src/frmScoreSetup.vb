@@ -96,11 +96,11 @@ Friend Class frmScoreSetup
             If String.Compare("CATEGORY", sTier.Substring(0, 8)) = 0 Then
                 'remove existing tiers
                 If clsCheck.D_ScoreTier(cDatabase, CType(mlLeagueID, Long), sType.Substring(4), 0, 0, 0) Then
-                    ' This loop has no exit test of its own. It stops when dg(i, ...) indexes past
-                    ' the last row and throws, and the empty Catch takes that. Any other exception
-                    ' ends it the same way, and later rows are not written.
+                    ' The loop stops after the grid's last row (Mono's dg(i, ...) gives DBNull past
+                    ' it instead of throwing). Any exception ends it in the empty Catch, and later
+                    ' rows are not written.
                     Try
-                        Do While True
+                        Do While i < dg.BindingContext(dg.DataSource, dg.DataMember).Count
                             If TierValueOK(i) = True Then
                                 ' Argument order is points, start, end, read from grid columns 2,
                                 ' 0 and 1. A row that fails shows a message and the loop goes on
