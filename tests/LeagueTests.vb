@@ -144,7 +144,7 @@ Public Class LeagueTests
     End Sub
 
     <Fact>
-    Public Sub DraftOrderIsDrawnMovedAndStoredOnOK()
+    Public Sub DraftOrderIsDrawnMovedDownAndUpAndStoredOnOK()
         FreshDatabase()
         Dim frm As TelriLio.frmParent = LogIn("DEMO")
         TelriLio.modGlobal.GetForm(frm, "frmLeagueSetup")
@@ -157,10 +157,11 @@ Public Class LeagueTests
                                   XClickArrow(FindControl(f, "udDown"))
                                   Assert.Equal(1, dg.CurrentRowIndex)
                                   XClickArrow(FindControl(f, "udDown"))
+                                  XClickArrow(FindControl(f, "udUp"))
                                   ClickButton(f, "OK")
                               End Sub)
         ClickButton(frm.frmCurrent, "SET DRAFT ORDER")
-        Assert.Equal({drawn(1), drawn(2), drawn(0), drawn(3)}, XOrder("Y"))
+        Assert.Equal({drawn(1), drawn(0), drawn(2), drawn(3)}, XOrder("Y"))
         Assert.Equal(4L, Scalar("SELECT COUNT(*) FROM draftorder WHERE dftLeagueID = 1"))
         frm.Close()
     End Sub
