@@ -49,8 +49,9 @@ CREATE TABLE pcreg (
 -- the code then reads the flags and counts without null checks, so they all have defaults.
 CREATE TABLE league (
     leaLeagueID       INTEGER PRIMARY KEY,
-    leaName           TEXT NOT NULL,
-    leaCode           TEXT NOT NULL,
+    -- Jet compares text without case: logging in by code and the duplicate checks rely on it.
+    leaName           TEXT NOT NULL COLLATE NOCASE,
+    leaCode           TEXT NOT NULL COLLATE NOCASE,
     leaCommissioner   TEXT,
     leaNumTeams       INTEGER NOT NULL DEFAULT 0,
     -- 1899-12-31 is the code's "no date set" (frmLeagueSetup). DATETIME, because the code formats
@@ -99,6 +100,10 @@ CREATE TABLE league (
 -- back (FormatException). This puts such a month/day/year value back into ISO form.
 CREATE TRIGGER league_dates_iso AFTER UPDATE OF leaDraftDay, leaDraftTimeLmt ON league
 BEGIN
+    -- A time on Jet's day zero prints as the time alone (CStr of 1899-12-30 00:01:30 is '00:01:30');
+    -- Jet stores it as that day and time, so it gets the day back.
+    UPDATE league SET leaDraftTimeLmt = '1899-12-30 ' || leaDraftTimeLmt
+    WHERE leaLeagueID = NEW.leaLeagueID AND leaDraftTimeLmt NOT LIKE '%/%' AND leaDraftTimeLmt NOT LIKE '%-%';
     UPDATE league SET leaDraftDay =
         printf('%04d-%02d-%02d',
             substr(substr(leaDraftDay, instr(leaDraftDay, '/') + 1), instr(substr(leaDraftDay, instr(leaDraftDay, '/') + 1), '/') + 1, 4),
@@ -134,7 +139,7 @@ END;
 CREATE TABLE leagueteam (
     teaID        INTEGER PRIMARY KEY AUTOINCREMENT,
     teaLeagueID  INTEGER NOT NULL,
-    teaName      TEXT NOT NULL,
+    teaName      TEXT NOT NULL COLLATE NOCASE,
     teaOwner     TEXT,
     teaPhone     TEXT,
     teaEmail     TEXT,
