@@ -102,8 +102,9 @@ Public Class DraftTests
         Leave(frm)
     End Sub
 
-    Private Function StartedDraft() As TelriLio.frmDraft
+    Private Function StartedDraft(Optional ByVal bKeeper As Boolean = True) As TelriLio.frmDraft
         Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        If Not bKeeper Then TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft")
         WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
         ClickButton(frm, "btnStartDraft")
         Return frm
@@ -115,10 +116,8 @@ Public Class DraftTests
     End Sub
 
     <Fact>
-    Public Sub SnakeOrderTurnsAtTheEndsAndPositionLimitsHoldTheClock()
-        FreshDatabase()
-        TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft")
-        Dim frm As TelriLio.frmDraft = StartedDraft()
+    Public Sub SnakeOrderTurnsAtTheEndsAndPositionLimitsKeepTheTeamUp()
+        Dim frm As TelriLio.frmDraft = StartedDraft(False)
         Dim order As New List(Of String)
         For i As Integer = 1 To 8
             order.Add(frm.lblTeam.Text.ToUpper)

@@ -203,6 +203,8 @@ Friend Class frmMockDraft
 
         If Not cSQL.F_MockDraftList(mcDB, oDSet, mlLeague, bCPU) Then Exit Sub
 
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dg.DataSource = Nothing
         ' DataMember must be set first, because SetupGenerateGrid copies it into the table style's
         ' MappingName, and the style applies only when that matches the table name.
         dg.DataMember = oDSet.Tables(0).TableName
@@ -213,7 +215,6 @@ Friend Class frmMockDraft
         End If
 
         dg.DataSource = oDSet.DefaultViewManager
-        dg.DataMember = oDSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dg.ParentRowsVisible = False
         dg.ReadOnly = True
         dg.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None
@@ -308,10 +309,11 @@ ErrorHandler:
 
         If Not cSQL.F_TeamANDLeague(mcDB, oDSet, strFields, mlLeague) Then Exit Sub
 
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dgTeam.DataSource = Nothing
         dgTeam.DataMember = oDSet.Tables(0).TableName
         NumTeamRows = oDSet.Tables(0).Rows.Count
         dgTeam.DataSource = oDSet.DefaultViewManager
-        dgTeam.DataMember = oDSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgTeam.ParentRowsVisible = False
         dgTeam.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None
 

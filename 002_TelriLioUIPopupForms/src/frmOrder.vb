@@ -249,7 +249,6 @@ Partial Friend Class frmOrder
             ' NumTeamRows is set only here, and OK compares it with NumOrderRows.
             NumTeamRows = oData.Tables(0).Rows.Count
             dgTeam.DataSource = oData.DefaultViewManager
-            dgTeam.DataMember = oData.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgTeam.ParentRowsVisible = False
             dgTeam.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None
 
@@ -329,7 +328,6 @@ Partial Friend Class frmOrder
             Me.dgOrder.DataMember = oData.Tables(0).TableName
             NumOrderRows = oData.Tables(0).Rows.Count
             dgOrder.DataSource = oData.DefaultViewManager
-            dgOrder.DataMember = oData.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgOrder.ParentRowsVisible = False
             dgOrder.ReadOnly = True
             dgOrder.ParentRowsLabelStyle = System.Windows.Forms.DataGridParentRowsLabelStyle.None

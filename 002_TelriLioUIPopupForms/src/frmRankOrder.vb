@@ -129,10 +129,11 @@ Friend Class frmRankOrder
             Exit Sub
         End If
 
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dgPlayers.DataSource = Nothing
         dgPlayers.DataMember = cDS.Tables(0).TableName
         NumRows = cDS.Tables(0).Rows.Count
         dgPlayers.DataSource = cDS.DefaultViewManager
-        dgPlayers.DataMember = cDS.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayers.ParentRowsVisible = False
         dgPlayers.CaptionVisible = False
         dgPlayers.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None

@@ -375,9 +375,10 @@ studBallerStop:
             End If
             If Not oReader.IsClosed Then oReader.Close()
             If clsSQL.F_SearchPlayers(cDatabase, oDataSet, bNoTeamReq, sSearch, sType) Then
+                ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+                dgPlayer.DataSource = Nothing
                 dgPlayer.DataMember = oDataSet.Tables(0).TableName
                 dgPlayer.DataSource = oDataSet.DefaultViewManager
-                dgPlayer.DataMember = oDataSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
                 dgPlayer.ParentRowsVisible = False
                 dgPlayer.CaptionVisible = False
                 dgPlayer.ReadOnly = True
@@ -1174,9 +1175,10 @@ studBallerExit:
             If Not clsSQL.F_NFLPlayers(cDatabase, oDataSet, mlLeagueID, "'SCOUT' as btnScout, 'DRAFT' as btnDraft", sPosition, True) Then GoTo studBallerStop
         End If
 
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dgPlayer.DataSource = Nothing
         dgPlayer.DataMember = oDataSet.Tables(0).TableName
         dgPlayer.DataSource = oDataSet.DefaultViewManager
-        dgPlayer.DataMember = oDataSet.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayer.ParentRowsVisible = False
         dgPlayer.CaptionVisible = False
         dgPlayer.ReadOnly = True

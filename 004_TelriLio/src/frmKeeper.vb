@@ -298,13 +298,14 @@ Friend Class frmKeeper
             If Not cSQL.F_NFLPlayers(cDatabase, rs, mlLeagueID, "'False' as chkState ", sPosition, False) Then Exit Sub
         End If
 
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dgPlayer.DataSource = Nothing
         ' DataMember must be set before SetupPlayerGrid, because the table style takes its
         ' MappingName from it and is applied only when that name matches.
         dgPlayer.DataMember = rs.Tables(0).TableName
         NumPlayers = rs.Tables(0).Rows.Count
         rs.Tables(0).Columns("chkState").DefaultValue = False
         dgPlayer.DataSource = rs.DefaultViewManager
-        dgPlayer.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgPlayer.ParentRowsVisible = False
         dgPlayer.ReadOnly = False
         dgPlayer.CaptionVisible = False
@@ -411,10 +412,11 @@ Friend Class frmKeeper
         If Not cSQL.F_KeeperPlayers(cDatabase, rs, mlLeagueID, lTeamID) Then
             Exit Sub
         End If
+        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        dgAvail.DataSource = Nothing
         dgAvail.DataMember = rs.Tables(0).TableName
         NumRows = rs.Tables(0).Rows.Count
         dgAvail.DataSource = rs.DefaultViewManager
-        dgAvail.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
         dgAvail.ParentRowsVisible = False
         dgAvail.CaptionVisible = False
         dgAvail.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
@@ -564,9 +566,10 @@ Friend Class frmKeeper
         Dim rs As DataSet
         cSQL = New clsSQL
         If cSQL.F_TeamANDLeague(cDatabase, rs, "teaID, teaName, teaOwner", mlLeagueID) Then
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgTeam.DataSource = Nothing
             dgTeam.DataMember = rs.Tables(0).TableName
             dgTeam.DataSource = rs.DefaultViewManager
-            dgTeam.DataMember = rs.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgTeam.ParentRowsVisible = False
             dgTeam.CaptionVisible = False
             dgTeam.ReadOnly = True

@@ -147,9 +147,8 @@ Public Class OleDbDataAdapter
     End Function
 
     ''' <summary>
-    ''' Adds the rows to the named table, creating it and any missing column. As Jet names them, a
-    ''' column name that the select gives more than once is qualified by the table's alias, or its
-    ''' name where it has none: proj.player_id, rp.player_id. Only then does a name get a number.
+    ''' Adds the rows to the named table, creating it and any missing column. As with the .NET data
+    ''' adapters, a repeated column name gets a number: player_ID, player_ID1, player_ID2.
     ''' </summary>
     Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
         Dim reader As OleDbDataReader = m_SelectCommand.ExecuteReader()
@@ -171,14 +170,8 @@ Public Class OleDbDataAdapter
             Dim names As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             Dim sName As String
             Dim n As Integer
-            Dim seen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            Dim repeated As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            For i = 0 To reader.FieldCount - 1
-                If Not seen.Add(reader.GetName(i)) Then repeated.Add(reader.GetName(i))
-            Next
             For i = 0 To reader.FieldCount - 1
                 sName = reader.GetName(i)
-                If repeated.Contains(sName) Then sName = XTableAlias(reader.GetTableName(i)) & "." & sName
                 n = 0
                 While names.Contains(sName)
                     n += 1
@@ -230,11 +223,6 @@ Public Class OleDbDataAdapter
         Next
         If t Is Nothing Then Return reader.GetFieldType(i)
         Return t
-    End Function
-
-    Private Function XTableAlias(ByVal sTable As String) As String
-        Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(m_SelectCommand.CommandText, "\b" & sTable & "\s+AS\s+(\w+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-        Return IIf(m.Success, m.Groups(1).Value, sTable)
     End Function
 
     Private Function XIsNumber(ByVal t As Type) As Boolean

@@ -124,10 +124,6 @@ Public Class OleDbDataReader
         Return m_Reader.GetDataTypeName(i)
     End Function
 
-    Friend Function GetTableName(ByVal i As Integer) As String
-        Return CStr(m_Reader.GetSchemaTable().Rows(i)("BaseTableName"))
-    End Function
-
     Friend Function GetFieldType(ByVal i As Integer) As Type
         Return m_Reader.GetFieldType(i)
     End Function

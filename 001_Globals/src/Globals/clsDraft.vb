@@ -478,12 +478,13 @@ Public Class clsDraft
             End If
         End If
         If bFound Then
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgYearly.DataSource = Nothing
             ' DataMember is set before SetupYearlyGrid because the table style takes its
             ' MappingName from it. A style whose name does not match the bound table is ignored,
             ' and the default columns are shown instead.
             dgYearly.DataMember = dtStats.Tables(0).TableName
             dgYearly.DataSource = dtStats.DefaultViewManager
-            dgYearly.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgYearly.ParentRowsVisible = False
             dgYearly.CaptionVisible = False
             dgYearly.ReadOnly = True
@@ -985,18 +986,20 @@ Public Class clsDraft
             End If
         End If
         If bFound Then
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgProjected.DataSource = Nothing
             dgProjected.DataMember = dtStats.Tables(0).TableName
             dgProjected.DataSource = dtStats.DefaultViewManager
-            dgProjected.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected.ParentRowsVisible = False
             dgProjected.CaptionVisible = False
             dgProjected.ReadOnly = True
             dgProjected.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgProjected2.DataSource = Nothing
             ' Both grids use the same DataSource and DataMember. On one form they share a
             ' CurrencyManager, so their current rows stay together.
             dgProjected2.DataMember = dtStats.Tables(0).TableName
             dgProjected2.DataSource = dtStats.DefaultViewManager
-            dgProjected2.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected2.ParentRowsVisible = False
             dgProjected2.CaptionVisible = False
             dgProjected2.ReadOnly = True
@@ -1533,9 +1536,10 @@ Public Class clsDraft
         End If
         ' If no projection is found, the grid keeps its previous binding.
         If bFound Then
+            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+            dgProjected.DataSource = Nothing
             dgProjected.DataMember = dtStats.Tables(0).TableName
             dgProjected.DataSource = dtStats.DefaultViewManager
-            dgProjected.DataMember = dtStats.Tables(0).TableName ' Mono's DataGrid drops DataMember when a bound grid gets a new DataSource.
             dgProjected.ParentRowsVisible = False
             dgProjected.CaptionVisible = False
             dgProjected.ReadOnly = True
