@@ -167,4 +167,58 @@ Public Class DraftTests
         Assert.False(frm.Timer1.Enabled)
         Leave(frm)
     End Sub
+
+    <Fact>
+    Public Sub AdjustStoresAChangedRankAndShowsTheListInRankOrder()
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        Dim lPlayer As Long
+        Dim sFirstID As String = ""
+        WhenShown("frmRankOrder", Sub(f)
+                                      Dim dlg As TelriLio.UI.PopupForms.frmRankOrder = CType(f, TelriLio.UI.PopupForms.frmRankOrder)
+                                      ClickTab(dlg.tsTeam, 1)
+                                      lPlayer = CLng(dlg.dgPlayers(3, 5))
+                                      dlg.dgPlayers(3, 3) = 0
+                                      ClickCell(dlg.dgPlayers, 3, 4)
+                                      sFirstID = dlg.dgPlayers(0, 5).ToString
+                                      ClickButton(f, "btnOK")
+                                  End Sub)
+        ClickButton(frm, "btnAdjust")
+        Assert.True(AllAnswered())
+        Assert.Equal(0, CInt(Scalar("SELECT totRankOrder FROM totals WHERE totType = 'P' AND totPlayerID = " & lPlayer)))
+        Assert.Equal(lPlayer.ToString, sFirstID)
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub LookupFiltersThePlayersAndTheStatsDialogShowsTheirReports()
+        Dim frm As TelriLio.frmDraft = DraftScreen("DEMO")
+        WhenShown("frmSearch", Sub(f)
+                                   CType(f, TelriLio.UI.PopupForms.frmSearch).txtLName.Text = "cald"
+                                   ClickButton(f, "btnOK")
+                               End Sub)
+        ClickButton(frm, "btnLookup")
+        Assert.Equal(1, CType(frm.dgPlayer.DataSource, DataViewManager).DataSet.Tables(0).Rows.Count)
+        Assert.Equal("Caldermoor", frm.dgPlayer.Item(0, 1))
+
+        Dim texts As New List(Of String)
+        WhenShown("frmStats", Sub(f)
+                                  Dim dlg As TelriLio.UI.PopupForms.frmStats = CType(f, TelriLio.UI.PopupForms.frmStats)
+                                  texts.Add(dlg.wb.Text)
+                                  ClickButton(f, "btnTransactions")
+                                  texts.Add(dlg.wb.Text)
+                                  ClickButton(f, "btnInjuries")
+                                  texts.Add(dlg.wb.Text)
+                                  For i As Integer = 0 To 5
+                                      ClickTab(dlg.tsStats, i)
+                                  Next
+                                  texts.Add(dlg.dgProjected(0, 0).ToString)
+                                  ClickButton(f, "btnOK")
+                              End Sub)
+        frm.GetType().GetMethod("dgPlayer_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {frm.dgPlayer, EventArgs.Empty})
+        Assert.True(AllAnswered())
+        Assert.Contains("may earn third-down work", texts(0))
+        Assert.Contains("Drafted in the third round", texts(1))
+        Assert.Contains("INJURY INFO", texts(2))
+        Leave(frm)
+    End Sub
 End Class

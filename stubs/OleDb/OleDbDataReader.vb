@@ -35,7 +35,7 @@ Public Class OleDbDataReader
     End Sub
 
     Private Shared Function XShortName(ByVal sName As String) As String
-        Dim m As Match = Regex.Match(sName, "^(\w+|\(subquery-\d+\))\.(\w+)$")
+        Dim m As Match = Regex.Match(sName, "^(\w+|\((?:subquery|join)-\d+\))\.(\w+)$")
         Return If(m.Success, m.Groups(2).Value, sName)
     End Function
 
