@@ -221,4 +221,66 @@ Public Class DraftTests
         Assert.Contains("INJURY INFO", texts(2))
         Leave(frm)
     End Sub
+
+    <Fact>
+    Public Sub MockDraftComputerTeamsPickUntilTheUserTeamIsUpAndStopMockResets()
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        Dim sUser As String = ""
+        WhenShown("frmMockDraft", Sub(f)
+                                      Dim dlg As TelriLio.UI.PopupForms.frmMockDraft = CType(f, TelriLio.UI.PopupForms.frmMockDraft)
+                                      For i As Integer = 0 To 3
+                                          ClickCell(dlg.dgTeam, i, IIf(i = 2, 2, 3))
+                                      Next
+                                      sUser = dlg.dgTeam(2, 0).ToString.ToUpper
+                                      ClickButton(f, "btnOK")
+                                  End Sub)
+        WhenShown("frmOrder", Sub(f)
+                                  Dim dlg As TelriLio.UI.PopupForms.frmOrder = CType(f, TelriLio.UI.PopupForms.frmOrder)
+                                  For i As Integer = 0 To 3
+                                      ClickCell(dlg.dgTeam, i, 2)
+                                  Next
+                                  ClickButton(f, "btnOK")
+                              End Sub)
+        ClickButton(frm, "btnMock")
+        Assert.True(AllAnswered())
+        Assert.Equal("STOP MOCK", frm.btnMock.Caption)
+        ' The two computer teams ahead of the user's team have picked; the user's team is up.
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftMock = 'Y'")))
+        Assert.Equal(sUser, frm.lblTeam.Text)
+        Assert.False(frm.btnStartDraft.Enabled)
+
+        Pick(frm, 0)
+        ' The last computer team picks twice at the turn of the snake, then the user is up again.
+        Assert.Equal(5, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftMock = 'Y'")))
+        Assert.Equal(sUser, frm.lblTeam.Text)
+
+        ClickButton(frm, "btnMock")
+        Assert.Equal("MOCK DRAFT", frm.btnMock.Caption)
+        Assert.True(frm.btnStartDraft.Enabled)
+        Assert.False(frm.lblTeam.Visible)
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub ComputerTakesTheBestRankedPlayerOfAnOpenStarterSlot()
+        FreshDatabase()
+        Dim db As clsDatabase = TelriLio.modGlobal.cDatabase
+        Dim cS As New clsSQL
+        For Each lPlayer As Long In New Long() {1001, 1013, 1014}
+            Assert.True(cS.A_PlayerTotals(db, 1, lPlayer, 1, 10D, "P"))
+        Next
+        Assert.True(cS.A_PlayerTotals(db, 1, 1007, 1, 50D, "P"))
+        ' One starting quarterback and kicker: a second quarterback still fits, a third does not.
+        Dim start As New clsStructures.clsStartPlayer With {.StartQB = 1, .StartPK = 1}
+        Dim cMock As New clsMockDraft(db, 1, start, 10)
+        Dim lID As Integer, sFirst As String = "", sLast As String = "", sPos As String = ""
+        For Each lPlayer As Long In New Long() {1001, 1013}
+            Assert.Equal("P", cMock.GetNextBestPlayer(start, lID, sFirst, sLast, sPos, 3))
+            Assert.Equal("QB", sPos)
+            Assert.True(cS.A_DraftedPlayer(db, 1, 3, lID, 1, sPos, "Y", "D"))
+            Assert.True(cS.A_TeamPlayerDraft(db, lID, sPos))
+        Next
+        Assert.Equal("P", cMock.GetNextBestPlayer(start, lID, sFirst, sLast, sPos, 3))
+        Assert.Equal(1007, lID)
+    End Sub
 End Class

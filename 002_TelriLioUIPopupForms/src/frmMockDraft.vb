@@ -309,8 +309,6 @@ ErrorHandler:
 
         If Not cSQL.F_TeamANDLeague(mcDB, oDSet, strFields, mlLeague) Then Exit Sub
 
-        ' Under Mono a grid bound again keeps no columns unless it is unbound first.
-        dgTeam.DataSource = Nothing
         dgTeam.DataMember = oDSet.Tables(0).TableName
         NumTeamRows = oDSet.Tables(0).Rows.Count
         dgTeam.DataSource = oDSet.DefaultViewManager
@@ -443,7 +441,7 @@ ErrorHandler:
         dgTeam.Select(dgTeam.CurrentRowIndex)
     End Sub
 
-    Private Sub dgCPU_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgCPU_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgCPU.CurrentCellChanged
 
         If dgCPU.CurrentRowIndex < 0 Then Exit Sub
 
