@@ -283,4 +283,46 @@ Public Class DraftTests
         Assert.Equal("P", cMock.GetNextBestPlayer(start, lID, sFirst, sLast, sPos, 3))
         Assert.Equal(1007, lID)
     End Sub
+
+    Private Function KeeperRounds(ByVal lTeamID As Integer) As String
+        Dim o As Object = Scalar("SELECT group_concat(dftRound) FROM (SELECT dftRound FROM draft WHERE dftDrafted = 'K' AND dftTeamID = " & lTeamID & " ORDER BY dftRound)")
+        Return If(IsDBNull(o), "", o.ToString)
+    End Function
+
+    <Fact>
+    Public Sub KeepersAreAddedInTheNextRoundsUpdatedToAFreeRoundAndDeleted()
+        FreshDatabase()
+        Dim parent As TelriLio.frmParent = LogIn("DEMO")
+        TelriLio.modGlobal.GetForm(parent, "frmKeeper")
+        Dim frm As TelriLio.frmKeeper = CType(parent.frmCurrent, TelriLio.frmKeeper)
+        Dim r As Integer = 0
+        While CInt(frm.dgTeam(r, 2)) <> 3
+            r += 1
+        End While
+        ClickCell(frm.dgTeam, r, 0)
+        ClickTab(frm.tsTeam, 0)
+        frm.dgPlayer(0, 0) = "True"
+        frm.dgPlayer(1, 0) = "True"
+        ClickButton(frm, "btnADD")
+        Assert.Equal("1,2", KeeperRounds(3))
+
+        frm.dgAvail(1, 3) = 5
+        ClickCell(frm.dgAvail, 1, 7)
+        Assert.Equal("1,5", KeeperRounds(3))
+        ' A round the team already fills is refused.
+        frm.dgAvail(0, 3) = 5
+        ClickCell(frm.dgAvail, 0, 7)
+        Assert.Equal("1,5", KeeperRounds(3))
+
+        ClickCell(frm.dgAvail, 0, 8)
+        Assert.Equal("5", KeeperRounds(3))
+        ClickTab(frm.tsTeam, 1)
+        frm.dgPlayer(0, 0) = "True"
+        ClickButton(frm, "btnADD")
+        Assert.Equal("5,6", KeeperRounds(3))
+        frm.mnuDeleteAll.PerformClick()
+        Assert.Equal("", KeeperRounds(3))
+        Assert.Equal("10", KeeperRounds(1))
+        Leave(frm)
+    End Sub
 End Class

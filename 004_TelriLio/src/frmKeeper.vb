@@ -73,7 +73,7 @@ Friend Class frmKeeper
                         PopulateAvailGrid(CType(dgTeam.Item(dgTeam.CurrentRowIndex, 2), Long))
                         ' Unticks the row once it has been added, so a second click on the button
                         ' does not add it again.
-                        dgPlayer.Item(intRow, 0) = False
+                        dgPlayer.Item(intRow, 0) = "False" ' Mono's DataGridBoolColumn takes its FalseValue, not a Boolean.
                     End If
                 End If
             End If
@@ -304,7 +304,12 @@ Friend Class frmKeeper
         ' MappingName from it and is applied only when that name matches.
         dgPlayer.DataMember = rs.Tables(0).TableName
         NumPlayers = rs.Tables(0).Rows.Count
-        rs.Tables(0).Columns("chkState").DefaultValue = False
+        ' Mono's DataGridBoolColumn reads a ticked box back only from a Boolean column, so the
+        ' query's text column is replaced by a Boolean one; the rows already read get False too.
+        Dim cChkState As New DataColumn("chkState", GetType(Boolean))
+        cChkState.DefaultValue = False
+        rs.Tables(0).Columns.Remove("chkState")
+        rs.Tables(0).Columns.Add(cChkState)
         dgPlayer.DataSource = rs.DefaultViewManager
         dgPlayer.ParentRowsVisible = False
         dgPlayer.ReadOnly = False
@@ -566,8 +571,6 @@ Friend Class frmKeeper
         Dim rs As DataSet
         cSQL = New clsSQL
         If cSQL.F_TeamANDLeague(cDatabase, rs, "teaID, teaName, teaOwner", mlLeagueID) Then
-            ' Under Mono a grid bound again keeps no columns unless it is unbound first.
-            dgTeam.DataSource = Nothing
             dgTeam.DataMember = rs.Tables(0).TableName
             dgTeam.DataSource = rs.DefaultViewManager
             dgTeam.ParentRowsVisible = False
