@@ -555,7 +555,12 @@ ShowResults:
 		dg.CaptionVisible = False
 		dg.ReadOnly = False
 		' New rows get False rather than null, matching AllowNull = False on the checkbox column.
-		ds.Tables(0).Columns("chkState").DefaultValue = False
+		' Mono's DataGridBoolColumn reads a ticked box back only from a Boolean column, so the
+		' query's text column is replaced by a Boolean one; the rows already read get False too.
+		Dim cChkState As New DataColumn("chkState", GetType(Boolean))
+		cChkState.DefaultValue = False
+		ds.Tables(0).Columns.Remove("chkState")
+		ds.Tables(0).Columns.Add(cChkState)
 		dg.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
 		
 		Call SetupPlayerGrid(dg)
@@ -747,7 +752,7 @@ ShowResults:
     ''' Also called from Load to set up the default tab. It resets the whole form before adjusting
     ''' visibility.
     ''' </summary>
-    Private Sub tpStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpStart.Click
+    Private Sub tpStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpStart.Click, tcCompare.SelectedIndexChanged
 
         Call btnReset_Click(Me.btnReset, New System.EventArgs())
 

@@ -150,7 +150,7 @@ Friend Class frmReports
                 .CloseTable()
                 .WriteEnter()
                 .WriteEnter()
-            Loop Until oRead.Read = False
+            Loop Until sNextTeam = sTeam
 
             .HTMLFooter()
 
@@ -568,7 +568,7 @@ cleanup:
             Do
                 .WriteNewRow()
 
-                If (lnSpot - 25) < oDEF.Tables(0).Rows.Count - 1 Then
+                If (lnSpot - 25) < oDEF.Tables(0).Rows.Count Then
                     ' The defense row has city and name columns in team mode, and first_name and
                     ' last_name columns otherwise, matching the query chosen above.
                     If bTeamDefOnly Then
@@ -596,7 +596,7 @@ cleanup:
                     .WriteNewColumn(oWRs.Tables(0).Rows(lnSpot + 1).Item("game_week"), "middle", "1", 1)
                 End If
 
-                If (lnSpot - 25) < oKs.Tables(0).Rows.Count - 1 Then
+                If (lnSpot - 25) < oKs.Tables(0).Rows.Count Then
                     .WriteNewColumn(oKs.Tables(0).Rows(lnSpot - 25).Item("first_name") & " " & oKs.Tables(0).Rows(lnSpot - 25).Item("last_name"), "middle", "1", 1)
                     .WriteNewColumn(oKs.Tables(0).Rows(lnSpot - 25).Item("game_week"), "middle", "1", 1)
                 End If

@@ -433,7 +433,7 @@ Public Class clsSQL
                "LEFT JOIN totals as tot ON tot.totplayerid = t.team_id) " & _
                "LEFT JOIN bye_week as bw ON bw.team_id = t.team_id) " & _
                "WHERE bw.season = (SELECT Max(s.season) AS season FROM season AS s) AND tot.totType = 'T' " & _
-               "ORDER BY " & sOrderBy
+               sOrderBy
 
 
         cDB.Read(reader, sSQL)
