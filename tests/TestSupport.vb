@@ -78,6 +78,15 @@ Friend Module TestSupport
                                    End Sub)
     End Sub
 
+    ''' <summary>Answers Mono's file dialog of dlg as the user does: types the path, clicks its save button.</summary>
+    Public Sub AnswerFileDialog(ByVal dlg As FileDialog, ByVal sPath As String)
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        WhenShown("DialogForm", Sub(f)
+                                    CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = sPath
+                                    CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
+                                End Sub)
+    End Sub
+
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
         If s_Pending.Count = 0 Then
             s_Timer.Stop()

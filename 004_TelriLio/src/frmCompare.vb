@@ -538,10 +538,6 @@ ShowResults:
             Exit Sub
         End If
 
-		' DataMember must be set before SetupPlayerGrid, which uses it as the table style
-		' MappingName.
-		dg.DataMember = ds.Tables(0).TableName
-
         ' The grid is told apart by its Name, so renaming dgTeam makes every grid update
         ' NumCompareRows.
         If dg.Name = "dgTeam" Then
@@ -550,7 +546,11 @@ ShowResults:
             NumCompareRows = ds.Tables(0).Rows.Count
         End If
 
+		' DataMember must be set before SetupPlayerGrid, which uses it as the table style
+		' MappingName, and after DataSource: Mono's DataGrid drops it when a bound grid gets a new
+		' DataSource.
 		dg.DataSource = ds.DefaultViewManager
+		dg.DataMember = ds.Tables(0).TableName
 		dg.ParentRowsVisible = False
 		dg.CaptionVisible = False
 		dg.ReadOnly = False
@@ -730,8 +730,8 @@ ShowResults:
             Exit Sub
         End If
 
-		dgCompare.DataMember = ds.Tables(0).TableName
 		dgCompare.DataSource = ds.DefaultViewManager
+		dgCompare.DataMember = ds.Tables(0).TableName
 		dgCompare.ParentRowsVisible = False
 		dgCompare.CaptionVisible = False
 		dgCompare.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None

@@ -192,8 +192,10 @@ Friend Class frmDepthChart
         If SQL.F_DepthChartByPosition(cDatabase, ds, lTeamID, sPosition) Then
 
             'Set up the grid
-            dg.DataMember = ds.Tables(0).TableName
+            ' The source comes first: Mono's DataGrid drops the DataMember when a bound grid gets a new
+            ' DataSource, as the refilled grids here do.
             dg.DataSource = ds.DefaultViewManager
+            dg.DataMember = ds.Tables(0).TableName
             dg.ParentRowsVisible = False
             dg.Enabled = True
             dg.ReadOnly = True
