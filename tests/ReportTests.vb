@@ -118,6 +118,105 @@ Public Class ReportTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub CompareRunsTheStarterAndTradeAnalysesAndResets()
+        Dim frm As TelriLio.frmParent = OpenScreen("frmCompare")
+        Dim cmp As Form = frm.frmCurrent
+        Dim cmbTeam As ComboBox = CType(FindControl(cmp, "cmbTeam"), ComboBox)
+        Dim dgTeam As DataGrid = CType(FindControl(cmp, "dgTeam"), DataGrid)
+        Dim dgCompare As DataGrid = CType(FindControl(cmp, "dgCompare"), DataGrid)
+        ' Start / bench: Tackle Box's first pick against the team's next player.
+        cmbTeam.SelectedIndex = cmbTeam.FindStringExact("Tackle Box")
+        Assert.Equal("Ashwick", dgTeam(0, 2))
+        ClickButton(cmp, "btnAnalysis")
+        Dim results As DataTable = CType(CType(FindControl(cmp, "dgResults"), DataGrid).DataSource, DataTable)
+        Dim rows() As String = results.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(1))).ToArray()
+        Assert.Equal({"Last 3 Weeks", "Against Opponent", "Opposing Team Rank", "Team Record", ""}, rows.Take(5).ToArray())
+        Dim scores() As Integer = rows.Skip(5).Select(Function(r) CInt(r.Split(" "c)(0))).ToArray()
+        Assert.Equal(If(scores(0) > scores(1), "Thaddeus Ashwick", "Corwin Brinholm"), FindControl(cmp, "lblRecStarter").Text)
+        ' Trade: Mordecai Rookwood (RB, round 7) for Safety Valve's Hamish Quarrington (RB, round 5).
+        CType(FindControl(cmp, "tcCompare"), TabControl).SelectedIndex = 1
+        cmbTeam.SelectedIndex = cmbTeam.FindStringExact("Tackle Box")
+        Dim cmbCompare As ComboBox = CType(FindControl(cmp, "cmbCompare"), ComboBox)
+        cmbCompare.SelectedIndex = cmbCompare.FindStringExact("Safety Valve")
+        Dim shown As New List(Of String)
+        AnswerMessage("OK", shown)
+        dgTeam(6, 0) = "True"
+        ClickButton(cmp, "btnAnalysis")
+        Assert.Equal({"A trade must have player(s) from both teams."}, shown)
+        dgCompare(4, 0) = "True"
+        ClickButton(cmp, "btnAnalysis")
+        ' 184.8 is more than 5% over 120.9; the two best backs go from 334.9 + 120.9 to 334.9 + 184.8.
+        Assert.Equal({"Rookwood", "Quarrington"}, {dgTeam(6, 2), dgCompare(4, 2)})
+        Assert.Equal({120.9, 184.8}, Names("SELECT totOverall FROM totals WHERE totLeagueID = 2 AND totPlayerID IN (1066, 1041) ORDER BY totOverall").Select(Function(s) CDbl(s)).ToArray())
+        Assert.Equal("This trade will benefit you, however, the point total is drastically in your favor." & vbNewLine & vbNewLine & "This trade is recommended by TelriLio.", FindControl(cmp, "txtTrade").Text)
+        Assert.Equal("PASSED", FindControl(cmp, "lblRecStarter").Text)
+        ClickButton(cmp, "btnReset")
+        Assert.Equal(-1, cmbTeam.SelectedIndex)
+        Assert.False(FindControl(cmp, "pbAnalysis").Visible)
+        Assert.False(dgCompare.Visible)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TradeAnalysisFailsUnevenTradesAndRosterLimits()
+        Dim frm As TelriLio.frmParent = OpenScreen("frmCompare")
+        Dim cmp As Form = frm.frmCurrent
+        CType(FindControl(cmp, "tcCompare"), TabControl).SelectedIndex = 1
+        Dim cmbTeam As ComboBox = CType(FindControl(cmp, "cmbTeam"), ComboBox)
+        cmbTeam.SelectedIndex = cmbTeam.FindStringExact("Tackle Box")
+        CType(FindControl(cmp, "cmbCompare"), ComboBox).SelectedIndex = 0
+        Dim dgTeam As DataGrid = CType(FindControl(cmp, "dgTeam"), DataGrid)
+        Dim dgCompare As DataGrid = CType(FindControl(cmp, "dgCompare"), DataGrid)
+        ' Ashwick (367.8) for Penwarden (306.3): more than 5% apart.
+        dgTeam(0, 0) = "True"
+        dgCompare(1, 0) = "True"
+        ClickButton(cmp, "btnAnalysis")
+        Assert.Equal("This trade does not have similar total point values. ", FindControl(cmp, "txtTrade").Text)
+        Assert.Equal("FAILED", FindControl(cmp, "lblRecStarter").Text)
+        ' Foxhollow (WR) for Penwarden and Quarrington: five backs, over the league's four.
+        Assert.Equal(4, CInt(Scalar("SELECT leaTotalRB FROM league WHERE leaLeagueID = 2")))
+        dgTeam(0, 0) = "False"
+        dgTeam(2, 0) = "True"
+        dgCompare(4, 0) = "True"
+        Dim shown As New List(Of String)
+        AnswerMessage("NO", shown)
+        ClickButton(cmp, "btnAnalysis")
+        Assert.Equal({"Even though your team will exceed the total limits, do you still wish to continue the trade analysis?"}, shown)
+        Assert.StartsWith("This trade will exceed the number of runningbacks your team can have.", FindControl(cmp, "txtTrade").Text)
+        Assert.Equal("FAILED", FindControl(cmp, "lblRecStarter").Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StarterAnalysisWeighsWhoScoredMoreInTheLastThreeGamesAndAgainstTheOpponent()
+        FreshDatabase()
+        ' Week 1 of 2026 is next: Brinholm's team 1 meets team 3, Pine Valley's back (team 2) meets team 5.
+        Dim a As New clsAnalyzeStarters
+        Assert.True(a.AnalyzeStarters(TelriLio.modGlobal.cDatabase, 2, 1, 1002, "RB", 2, 1015, "RB"))
+        Assert.False(a.GotByeWeek)
+        Assert.Equal(Winner(Points(1002, "LIMIT 3", 0), Points(1015, "LIMIT 3", 0)), a.Last3Weeks)
+        Assert.Equal(Winner(Points(1002, "", 3), Points(1015, "", 5)), a.AgainstOpponent)
+        ' No 2026 game is played yet: opponents' ranks and team records are even.
+        Assert.Equal(clsAnalyzeStarters.StarterAnalysisResult.sarDraw, a.OpposingTeamRank)
+        Assert.Equal(clsAnalyzeStarters.StarterAnalysisResult.sarDraw, a.TeamRecord)
+        Assert.Equal(If(a.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1, 48, 0) + If(a.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1, 31, 0), CInt(a.Player1Score))
+        Assert.Equal(If(a.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2, 48, 0) + If(a.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2, 31, 0), CInt(a.Player2Score))
+        Assert.Equal(Winner(CDec(a.Player1Score), a.Player2Score), a.Starter)
+    End Sub
+
+    ''' <summary>A back's points by league IDP's rules (a tenth a yard, six a touchdown) over his games.</summary>
+    Private Function Points(ByVal lPlayer As Integer, ByVal sLimit As String, ByVal lOpponent As Integer) As Decimal
+        Return CDec(Scalar("SELECT IFNULL(SUM(rush_yards / 10.0 + rec_yards / 10.0 + 6 * (rush_td + rec_td)), 0) FROM (SELECT pl.* FROM player_log_offense pl INNER JOIN game g ON g.game_code = pl.game_code " &
+                           "WHERE pl.player_id = " & lPlayer & " AND (" & lOpponent & " = 0 OR " & lOpponent & " IN (g.home_team_id, g.away_team_id)) ORDER BY pl.season DESC, g.game_week DESC " & sLimit & ")"))
+    End Function
+
+    Private Function Winner(ByVal d1 As Decimal, ByVal d2 As Decimal) As clsAnalyzeStarters.StarterAnalysisResult
+        If d1 > d2 Then Return clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1
+        If d1 < d2 Then Return clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2
+        Return clsAnalyzeStarters.StarterAnalysisResult.sarDraw
+    End Function
+
     Private Function Names(ByVal sql As String) As List(Of String)
         Dim ds As DataSet = Nothing
         Assert.True(TelriLio.modGlobal.cDatabase.FillData(ds, sql))

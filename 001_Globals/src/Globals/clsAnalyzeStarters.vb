@@ -241,8 +241,10 @@ EXIT_FUNCTION:
 		
 		For X = 1 To 2
 			
-			' Reset for each player so the second total does not start from the first.
+			' Reset for each player so the second total does not start from the first; FillData adds
+			' to a DataSet it is handed, so each player's games also get a new one.
 			ldPlayerScore = 0
+			rs = Nothing
 			
 			If X = 1 Then
 				lPlayerTeamID = mlPlayer1TeamID
@@ -519,6 +521,7 @@ EXIT_FUNCTION:
 		For X = 1 To 2
 			
 			ldPlayerScore = 0
+			rs = Nothing
 			
 			If X = 1 Then
 				lPlayerTeamID = mlPlayer1TeamID
