@@ -1528,8 +1528,10 @@ Public Class clsDraft
         End If
         ' If no projection is found, the grid keeps its previous binding.
         If bFound Then
-            dgProjected.DataMember = dtStats.Tables(0).TableName
+            ' The source comes first: Mono's DataGrid drops the DataMember when a bound grid gets a
+            ' new DataSource.
             dgProjected.DataSource = dtStats.DefaultViewManager
+            dgProjected.DataMember = dtStats.Tables(0).TableName
             dgProjected.ParentRowsVisible = False
             dgProjected.CaptionVisible = False
             dgProjected.ReadOnly = True
