@@ -538,10 +538,6 @@ ShowResults:
             Exit Sub
         End If
 
-		' DataMember must be set before SetupPlayerGrid, which uses it as the table style
-		' MappingName.
-		dg.DataMember = ds.Tables(0).TableName
-
         ' The grid is told apart by its Name, so renaming dgTeam makes every grid update
         ' NumCompareRows.
         If dg.Name = "dgTeam" Then
@@ -550,12 +546,21 @@ ShowResults:
             NumCompareRows = ds.Tables(0).Rows.Count
         End If
 
+		' DataMember must be set before SetupPlayerGrid, which uses it as the table style
+		' MappingName, and after DataSource: Mono's DataGrid drops it when a bound grid gets a new
+		' DataSource.
 		dg.DataSource = ds.DefaultViewManager
+		dg.DataMember = ds.Tables(0).TableName
 		dg.ParentRowsVisible = False
 		dg.CaptionVisible = False
 		dg.ReadOnly = False
 		' New rows get False rather than null, matching AllowNull = False on the checkbox column.
-		ds.Tables(0).Columns("chkState").DefaultValue = False
+		' Mono's DataGridBoolColumn reads a ticked box back only from a Boolean column, so the
+		' query's text column is replaced by a Boolean one; the rows already read get False too.
+		Dim cChkState As New DataColumn("chkState", GetType(Boolean))
+		cChkState.DefaultValue = False
+		ds.Tables(0).Columns.Remove("chkState")
+		ds.Tables(0).Columns.Add(cChkState)
 		dg.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
 		
 		Call SetupPlayerGrid(dg)
@@ -725,8 +730,8 @@ ShowResults:
             Exit Sub
         End If
 
-		dgCompare.DataMember = ds.Tables(0).TableName
 		dgCompare.DataSource = ds.DefaultViewManager
+		dgCompare.DataMember = ds.Tables(0).TableName
 		dgCompare.ParentRowsVisible = False
 		dgCompare.CaptionVisible = False
 		dgCompare.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
@@ -747,7 +752,7 @@ ShowResults:
     ''' Also called from Load to set up the default tab. It resets the whole form before adjusting
     ''' visibility.
     ''' </summary>
-    Private Sub tpStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpStart.Click
+    Private Sub tpStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpStart.Click, tcCompare.SelectedIndexChanged
 
         Call btnReset_Click(Me.btnReset, New System.EventArgs())
 
