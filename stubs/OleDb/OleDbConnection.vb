@@ -47,10 +47,6 @@ Public Class OleDbConnection
             Dim cmd As SqliteCommand = m_Connection.CreateCommand()
             cmd.CommandText = "SELECT COUNT(*) FROM sqlite_master"
             cmd.ExecuteScalar()
-            ' Columns come back as alias.column, so that OleDbDataReader can name a column that
-            ' stands twice in a join as Jet does.
-            cmd.CommandText = "PRAGMA full_column_names = 1; PRAGMA short_column_names = 0"
-            cmd.ExecuteNonQuery()
             cmd.Dispose()
         Catch ex As SqliteException
             Close()

@@ -1,7 +1,6 @@
 ' A stand-in for the Jet OLE DB provider that hands on to Mono.Data.Sqlite: the data reader.
 Imports System.Globalization
 Imports Mono.Data.Sqlite
-Imports System.Text.RegularExpressions
 
 Namespace OleDb
 ''' <summary>
@@ -13,31 +12,10 @@ Public Class OleDbDataReader
     Private m_Command As SqliteCommand
     Private m_Reader As SqliteDataReader
 
-    Private m_Names() As String
-
-    ''' <summary>
-    ''' Jet names a column by itself, and as alias.column only where two columns of the result have
-    ''' the same name, as proj.player_id and rp.player_id in a SELECT * over a join.
-    ''' </summary>
     Friend Sub New(ByVal cmd As SqliteCommand, ByVal reader As SqliteDataReader)
-        Dim counts As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
-        Dim i As Integer
         m_Command = cmd
         m_Reader = reader
-        ReDim m_Names(reader.FieldCount - 1)
-        For i = 0 To m_Names.Length - 1
-            m_Names(i) = reader.GetName(i)
-            counts(XShortName(m_Names(i))) = If(counts.ContainsKey(XShortName(m_Names(i))), counts(XShortName(m_Names(i))), 0) + 1
-        Next
-        For i = 0 To m_Names.Length - 1
-            If counts(XShortName(m_Names(i))) = 1 Then m_Names(i) = XShortName(m_Names(i))
-        Next
     End Sub
-
-    Private Shared Function XShortName(ByVal sName As String) As String
-        Dim m As Match = Regex.Match(sName, "^(\w+|\(subquery-\d+\))\.(\w+)$")
-        Return If(m.Success, m.Groups(2).Value, sName)
-    End Function
 
     Public Function Read() As Boolean
         Try
@@ -71,7 +49,7 @@ Public Class OleDbDataReader
     End Sub
 
     Public Function GetName(ByVal i As Integer) As String
-        Return m_Names(i)
+        Return m_Reader.GetName(i)
     End Function
 
     ''' <summary>
@@ -80,7 +58,7 @@ Public Class OleDbDataReader
     ''' </summary>
     Default Public ReadOnly Property Item(ByVal name As String) As Object
         Get
-            Dim i As Integer = Array.FindIndex(m_Names, Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase))
+            Dim i As Integer = m_Reader.GetOrdinal(name)
             If i < 0 Then Throw New IndexOutOfRangeException(name)
             Return GetValue(i)
         End Get
