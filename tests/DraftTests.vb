@@ -58,9 +58,9 @@ Public Class DraftTests
         cDraft.RankTeam(1)
         ' QB 1001: flat 186 + 158 - 26 + 36 + 16 = 370; pass-yard tiers 2, 4, 2 in 2025, 2024, 2023
         ' weigh 0.8, 0.2, 0.1: 2.6. Stored divided by 100.
-        Assert.Equal(3.726, CDbl(Scalar("SELECT totOverall FROM totals WHERE totPlayerID = 1001 AND totType = 'P'")), 6)
+        Assert.Equal(3.726, CDbl(Scalar("SELECT totOverall FROM totals WHERE totLeagueID = 1 AND totPlayerID = 1001 AND totType = 'P'")), 6)
         ' Team 1: flat 35 + 32 + 23 + 12 = 102; points-allowed tiers 0, 7, 11: 2.5.
-        Assert.Equal(1.045, CDbl(Scalar("SELECT totOverall FROM totals WHERE totPlayerID = 1 AND totType = 'T'")), 6)
+        Assert.Equal(1.045, CDbl(Scalar("SELECT totOverall FROM totals WHERE totLeagueID = 1 AND totPlayerID = 1 AND totType = 'T'")), 6)
     End Sub
 
     <Fact>
@@ -104,7 +104,7 @@ Public Class DraftTests
 
     Private Function StartedDraft(Optional ByVal bKeeper As Boolean = True) As TelriLio.frmDraft
         Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
-        If Not bKeeper Then TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft")
+        If Not bKeeper Then TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft WHERE dftLeagueID = 1")
         WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
         ClickButton(frm, "btnStartDraft")
         Return frm
@@ -184,7 +184,7 @@ Public Class DraftTests
                                   End Sub)
         ClickButton(frm, "btnAdjust")
         Assert.True(AllAnswered())
-        Assert.Equal(0, CInt(Scalar("SELECT totRankOrder FROM totals WHERE totType = 'P' AND totPlayerID = " & lPlayer)))
+        Assert.Equal(0, CInt(Scalar("SELECT totRankOrder FROM totals WHERE totLeagueID = 1 AND totType = 'P' AND totPlayerID = " & lPlayer)))
         Assert.Equal(lPlayer.ToString, sFirstID)
         Leave(frm)
     End Sub
@@ -245,13 +245,13 @@ Public Class DraftTests
         Assert.True(AllAnswered())
         Assert.Equal("STOP MOCK", frm.btnMock.Caption)
         ' The two computer teams ahead of the user's team have picked; the user's team is up.
-        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftMock = 'Y'")))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftMock = 'Y'")))
         Assert.Equal(sUser, frm.lblTeam.Text)
         Assert.False(frm.btnStartDraft.Enabled)
 
         Pick(frm, 0)
         ' The last computer team picks twice at the turn of the snake, then the user is up again.
-        Assert.Equal(5, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftMock = 'Y'")))
+        Assert.Equal(5, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftMock = 'Y'")))
         Assert.Equal(sUser, frm.lblTeam.Text)
 
         ClickButton(frm, "btnMock")
