@@ -1833,14 +1833,14 @@ INSERT INTO league (leaLeagueID, leaName, leaCode, leaCommissioner, leaNumTeams,
 (1, 'Sample Team Defense League', 'DEMO', 'Pat Example', 4, '2026-09-05 00:00:00', '1899-12-30 00:01:30', 50, 10, 'Y', 1, 2, 2, 1, 1, 1, 0, 0, 0, 0, 0, 2, 4, 4, 2, 1, 1, 0, 0, 0, 'S', 'N', 'Y'),
 (2, 'Sample Defensive Player League', 'IDP', 'Robin Sample', 4, '1899-12-31 00:00:00', '1899-12-30 00:02:00', 20, 12, 'N', 1, 2, 2, 1, 1, 0, 1, 1, 1, 0, 0, 2, 4, 4, 2, 1, 0, 2, 2, 2, 'S', 'S', 'N');
 INSERT INTO leagueteam (teaID, teaLeagueID, teaName, teaOwner, teaPhone, teaEmail, teaFeePaid, teaStillOwe) VALUES
-(1, 1, 'Gridiron Ghosts', 'Alex Rivers', '555-0101', 'alex@example.com', 50, 0),
-(2, 1, 'Sunday Surge', 'Jordan Hale', '555-0102', 'jordan@example.com', 25, 25),
-(3, 1, 'Blitz Brigade', 'Casey Moor', '555-0103', 'casey@example.com', 50, 0),
-(4, 1, 'End Zone Express', 'Morgan Lake', '555-0104', 'morgan@example.org', 0, 50),
-(5, 2, 'Tackle Box', 'Riley Stone', '555-0201', 'riley@example.net', 20, 0),
-(6, 2, 'Safety Valve', 'Taylor Brook', '555-0202', 'taylor@example.net', 20, 0),
-(7, 2, 'Pick Six', 'Jamie Fields', '555-0203', 'jamie@example.net', 10, 10),
-(8, 2, 'Red Zone Rovers', 'Drew Parker', '555-0204', 'drew@example.net', 0, 20);
+(1, 1, 'Gridiron Ghosts', 'Alex Rivers', '5555550101', 'alex@example.com', 50, 0),
+(2, 1, 'Sunday Surge', 'Jordan Hale', '5555550102', 'jordan@example.com', 25, 25),
+(3, 1, 'Blitz Brigade', 'Casey Moor', '5555550103', 'casey@example.com', 50, 0),
+(4, 1, 'End Zone Express', 'Morgan Lake', '5555550104', 'morgan@example.org', 0, 50),
+(5, 2, 'Tackle Box', 'Riley Stone', '5555550201', 'riley@example.net', 20, 0),
+(6, 2, 'Safety Valve', 'Taylor Brook', '5555550202', 'taylor@example.net', 20, 0),
+(7, 2, 'Pick Six', 'Jamie Fields', '5555550203', 'jamie@example.net', 10, 10),
+(8, 2, 'Red Zone Rovers', 'Drew Parker', '5555550204', 'drew@example.net', 0, 20);
 INSERT INTO draftorder (dftLeagueID, dftTeamID, dftOrder, dftType, dftIsCommitted) VALUES
 (1, 3, 1, 'R', 'Y'),
 (1, 1, 2, 'R', 'Y'),

@@ -106,6 +106,9 @@ Public Class LeagueTests
         Assert.Equal("01:30", frmL.dtpTime.Text)
         Assert.Equal(New Date(2026, 9, 5), frmL.mvDraft.SelectionStart)
         Assert.True(frmL.optTeamDef.Checked)
+        ' An UPDATE that changes nothing keeps the draft day, more than six days before today.
+        ClickButton(frmL, "UPDATE")
+        Assert.Equal(New Date(2026, 9, 5), Scalar("SELECT leaDraftDay FROM league WHERE leaCode = 'DEMO'"))
 
         frmL.txtCommissioner.Text = "LEE"
         frmL.txtRounds.Text = "14"
@@ -188,6 +191,10 @@ Public Class LeagueTests
         frmT.dgTeam.CurrentRowIndex = 1
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmT.dgTeam, New Object() {EventArgs.Empty})
         Assert.Equal("Sunday Surge", frmT.txtTeamName.Text)
+        ' Loaded, still owed is the league's fee less the amount paid; an UPDATE keeps it and the phone.
+        Assert.Equal({"(555) 555 - 0102", "25"}, {frmT.txtPhone.Text, frmT.txtStill.Text})
+        ClickButton(frmT, "UPDATE")
+        Assert.Equal("5555550102 25.0", Scalar("SELECT teaPhone || ' ' || teaStillOwe FROM leagueteam WHERE teaName = 'Sunday Surge'"))
         AnswerMessage("YES", m_Shown)
         ClickButton(frmT, "DELETE")
         Assert.Equal("Are you sure you want to delete team Sunday Surge", m_Shown.Single())

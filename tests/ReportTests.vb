@@ -185,6 +185,12 @@ Public Class ReportTests
         Assert.Equal({"Even though your team will exceed the total limits, do you still wish to continue the trade analysis?"}, shown)
         Assert.StartsWith("This trade will exceed the number of runningbacks your team can have.", FindControl(cmp, "txtTrade").Text)
         Assert.Equal("FAILED", FindControl(cmp, "lblRecStarter").Text)
+        ' Foxhollow for Penwarden and the kicker Torrance: two kickers, over the league's one.
+        dgCompare(4, 0) = "False"
+        dgCompare(6, 0) = "True"
+        AnswerMessage("NO", shown)
+        ClickButton(cmp, "btnAnalysis")
+        Assert.StartsWith("This trade will exceed the number of place kickers your team can have.", FindControl(cmp, "txtTrade").Text)
         frm.Close()
     End Sub
 

@@ -411,6 +411,10 @@ ShowResults:
 		
 		Dim ds As DataSet
 		
+		' The team list takes the focus before the grids are emptied or unbound: Mono's DataGrid
+		' fails when it loses the focus without its rows.
+		cmbTeam.Enabled = True
+		cmbTeam.Focus()
 		' Clearing the combos fires their SelectedIndexChanged handlers. Those handlers exit early
 		' when no team is selected.
 		XResetTeam(True) : XResetCompare(True)
@@ -420,7 +424,6 @@ ShowResults:
 		dgTeam.DataSource = ds
 		dgCompare.DataSource = ds
 		
-		cmbTeam.Enabled = True
 		' In trade mode the compare combo reappears only after a team is chosen in
 		' cmbTeam_SelectedIndexChanged.
 		cmbCompare.Visible = False
@@ -736,9 +739,11 @@ ShowResults:
 		dgCompare.CaptionVisible = False
 		dgCompare.ParentRowsLabelStyle = DataGridParentRowsLabelStyle.None
 		SetupPlayerGrid(dgCompare)
+		NumCompareRows = ds.Tables(0).Rows.Count
 		
 		If ds.Tables(0).Rows.Count > 0 Then
 			dgCompare.Select(dgCompare.CurrentRowIndex)
+			dgCompare.Visible = True
 			dgComparePlayer.Visible = True
 			cDraft.PopulateProjectedGrid(dgComparePlayer, dgCompare.Item(dgCompare.CurrentRowIndex, 3), dgCompare.Item(dgCompare.CurrentRowIndex, 5))
 			lblCompare.Text = dgCompare.Item(dgCompare.CurrentRowIndex, 1) & " " & dgCompare.Item(dgCompare.CurrentRowIndex, 2)

@@ -416,9 +416,10 @@ ErrHandler:
 
 
         ' The sentinel date compared here is treated as "no day chosen" and replaced by today.
-        ' Formatting to MM/dd/yyyy drops the time, so the calendar selects a whole day.
+        ' Formatting to MM/dd/yyyy drops the time, so the calendar selects a whole day. SetDate
+        ' selects that day alone, so SelectionEnd, which the update saves, is that day too.
         If Not IsDBNull(reader("leaDraftDay")) Then
-            mvDraft.SelectionStart = CDate(IIf(reader("leaDraftDay") = "12/31/1899", Format(Now, "MM/dd/yyyy"), Format(reader("leaDraftDay"), "MM/dd/yyyy")))
+            mvDraft.SetDate(CDate(IIf(reader("leaDraftDay") = "12/31/1899", Format(Now, "MM/dd/yyyy"), Format(reader("leaDraftDay"), "MM/dd/yyyy"))))
             txtDraftDay.Text = CStr(mvDraft.SelectionStart)
         Else
             mvDraft.SelectionStart = CDate(Format(Now, "MM/dd/yyyy"))
@@ -639,7 +640,7 @@ ErrHandler:
         End If
     End Sub
 
-    Private Sub txtFeesPerTeam_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtFeesPerTeam_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFeesPerTeam.Enter
         On Error GoTo ErrHandler
 
         Call Highlight()
@@ -673,7 +674,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub txtFeesPerTeam_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtFeesPerTeam_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFeesPerTeam.Leave
         On Error GoTo ErrHandler
 
         If txtFeesPerTeam.Text = "" Then

@@ -628,6 +628,7 @@ CloseUp:
                 If rdoScoreDefine.HasRows Then
                     If Not (rdoScoreDefine.IsClosed) Then rdoScoreDefine.Close()
                     mbFlatRate = False
+                    btnTier.Enabled = True
                     DetermineFrame(e.Node)
                 Else
                     If Not (rdoScoreDefine.IsClosed) Then rdoScoreDefine.Close()
@@ -1035,10 +1036,10 @@ SkipOut2:
         'so that we can have the pop up procedure below for deleting
         'the row
         If e.Button = MouseButtons.Right Then
-            ' HitTest reports -1 when the click is not on a row.
+            ' HitTest reports -1 when the click is not on a row; then no row is selected.
             mlRow = dg.HitTest(e.X, e.Y).Row
 
-            dg.Select(mlRow)    'makes the row that the mouse just clicked on the selected row
+            If mlRow >= 0 Then dg.Select(mlRow)    'makes the row that the mouse just clicked on the selected row
         End If
 
     End Sub

@@ -46,8 +46,9 @@ Friend Class frmTeamSetup
             rs.Close()
         End If
 
-        ' A blank fee paid or still-owed box is stored as 0.
-        If mcSQL.A_NewTeam(cDatabase, mlLeagueID, txtTeamName.Text, txtOwner.Text, txtPhone.Text, _
+        ' A blank fee paid or still-owed box is stored as 0. The phone is stored as its digits,
+        ' as dgTeam_DoubleClick reads it.
+        If mcSQL.A_NewTeam(cDatabase, mlLeagueID, txtTeamName.Text, txtOwner.Text, System.Text.RegularExpressions.Regex.Replace(txtPhone.Text, "\D", ""), _
                            txtEmail.Text, IIf(txtFeePaid.Text = "", 0, txtFeePaid.Text), _
                            IIf(txtStill.Text <> "", txtStill.Text, 0)) Then
             ' Read back the new team's ID by name so it becomes the current team, letting Update
@@ -109,7 +110,7 @@ Friend Class frmTeamSetup
         End If
 
         If mcSQL.U_Team(cDatabase, mlTeamID, mlLeagueID, txtTeamName.Text, _
-                        txtOwner.Text, txtPhone.Text, txtEmail.Text, CDec(IIf(txtFeePaid.Text = "", 0, txtFeePaid.Text)), CDec(IIf(txtStill.Text <> "", txtStill.Text, 0))) Then
+                        txtOwner.Text, System.Text.RegularExpressions.Regex.Replace(txtPhone.Text, "\D", ""), txtEmail.Text, CDec(IIf(txtFeePaid.Text = "", 0, txtFeePaid.Text)), CDec(IIf(txtStill.Text <> "", txtStill.Text, 0))) Then
             ' Reloads the grid and the league title so the edited row shows.
             ReadTeams()
         End If
@@ -199,7 +200,7 @@ Friend Class frmTeamSetup
         End If
         txtEmail.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 3)
         txtFeePaid.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 4)
-        txtStill.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 5)
+        txtFeePaid_Leave(Me, New EventArgs)
         ' The column indices here follow the field order in PopulateGrid. Column 6 is teaID, which
         ' is hidden but still readable.
         mlTeamID = dgTeam.Item(dgTeam.CurrentRowIndex, 6)
@@ -213,7 +214,7 @@ Friend Class frmTeamSetup
         End If
     End Sub
 
-    Private Sub txtFeePaid_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtFeePaid_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFeePaid.Leave
         Dim mcSQL As New clsSQL
         Dim rs As OleDb.OleDbDataReader
 

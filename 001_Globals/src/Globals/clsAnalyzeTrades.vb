@@ -430,7 +430,7 @@ Public Class clsAnalyzeTrades
                                             lTeamID, "TE")
                         cStartersFlag.StartTE = True
                     End If
-                Case "PK"
+                Case "K"
                     If bSelected = True And cStartersFlag.StartPK = False Then
                         XStartPointsByPosition(dgTeam, dgCompare, cTotalPoints, _
                                             cNewTotal, cStarters.StartPK, _
@@ -444,7 +444,7 @@ Public Class clsAnalyzeTrades
                                             lTeamID, "DEF")
                         cStartersFlag.StartDEF = True
                     End If
-                Case "DL"
+                Case "DE", "DT"
                     If bSelected = True And cStartersFlag.StartDL = False Then
                         XStartPointsByPosition(dgTeam, dgCompare, cTotalPoints, _
                                             cNewTotal, cStarters.StartDL, _
@@ -458,7 +458,7 @@ Public Class clsAnalyzeTrades
                                             lTeamID, "LB")
                         cStartersFlag.StartLB = True
                     End If
-                Case "DB"
+                Case "CB", "S"
                     If bSelected = True And cStartersFlag.StartDB = False Then
                         XStartPointsByPosition(dgTeam, dgCompare, cTotalPoints, _
                                             cNewTotal, cStarters.StartDB, _
@@ -703,7 +703,7 @@ Public Class clsAnalyzeTrades
                     If bSelected = False Then
                         Me.cTradeTotal.TotalTE = Me.cTradeTotal.TotalTE + 1
                     End If
-                Case "PK"
+                Case "K"
                     If bSelected = False Then
                         Me.cTradeTotal.TotalPK = Me.cTradeTotal.TotalPK + 1
                     End If
@@ -711,7 +711,7 @@ Public Class clsAnalyzeTrades
                     If bSelected = False Then
                         Me.cTradeTotal.TotalDEF = Me.cTradeTotal.TotalDEF + 1
                     End If
-                Case "DL"
+                Case "DE", "DT"
                     If bSelected = False Then
                         Me.cTradeTotal.TotalDL = Me.cTradeTotal.TotalDL + 1
                     End If
@@ -719,7 +719,7 @@ Public Class clsAnalyzeTrades
                     If bSelected = False Then
                         Me.cTradeTotal.TotalLB = Me.cTradeTotal.TotalLB + 1
                     End If
-                Case "DB"
+                Case "CB", "S"
                     If bSelected = False Then
                         Me.cTradeTotal.TotalDB = Me.cTradeTotal.TotalDB + 1
                     End If
@@ -742,15 +742,15 @@ Public Class clsAnalyzeTrades
                         Me.cTradeTotal.TotalWR = Me.cTradeTotal.TotalWR + 1
                     Case "TE"
                         Me.cTradeTotal.TotalTE = Me.cTradeTotal.TotalTE + 1
-                    Case "PK"
+                    Case "K"
                         Me.cTradeTotal.TotalPK = Me.cTradeTotal.TotalPK + 1
                     Case "DEF"
                         Me.cTradeTotal.TotalDEF = Me.cTradeTotal.TotalDEF + 1
-                    Case "DL"
+                    Case "DE", "DT"
                         Me.cTradeTotal.TotalDL = Me.cTradeTotal.TotalDL + 1
                     Case "LB"
                         Me.cTradeTotal.TotalLB = Me.cTradeTotal.TotalLB + 1
-                    Case "DB"
+                    Case "CB", "S"
                         Me.cTradeTotal.TotalDB = Me.cTradeTotal.TotalDB + 1
                 End Select
                 lTotal = lTotal + 1
