@@ -53,6 +53,7 @@ Public Class ReportTests
         Dim dc As Form = frm.frmCurrent
         ' Red Mesa plays a nose tackle and outside linebackers: the grids take those labels.
         Dim cmb As ComboBox = CType(FindControl(dc, "cmbTeams"), ComboBox)
+        Assert.Equal({0, 6}, {cmb.FindStringExact("Harbor City Gulls"), cmb.Items.Count})
         cmb.SelectedIndex = cmb.FindStringExact("Red Mesa Coyotes")
         For Each pair As String() In {({"dgQB", "QB", "QUARTERBACK"}), ({"dgDL2", "NT", "NOSE TACKLE"}), ({"dgLB1", "LOLB", "LEFT OUTSIDE LINEBACKER"})}
             Dim dg As DataGrid = CType(FindControl(dc, pair(0)), DataGrid)
@@ -77,7 +78,8 @@ Public Class ReportTests
         Dim sFirst As String = CStr(Scalar("SELECT p.last_name FROM draft d INNER JOIN player p ON p.player_id = d.dftPlayerID WHERE d.dftTeamID = 7 AND d.dftRound = 1"))
         Dim sLast As String = CStr(Scalar("SELECT p.last_name FROM draft d INNER JOIN player p ON p.player_id = d.dftPlayerID WHERE d.dftTeamID = 7 AND d.dftRound = 12"))
         Assert.InRange(rep.wb.Text.IndexOf(sFirst), rep.wb.Text.IndexOf("Pick Six"), rep.wb.Text.IndexOf(sLast))
-        ' Players, quarterbacks by rank, as chosen in the report options dialog.
+        ' Players, quarterbacks by rank, as chosen in the report options dialog; DEMO's ranks, prepared too, stay out.
+        TelriLio.modGlobal.cDatabase.Insert("INSERT INTO totals (totLeagueID, totPlayerID, totTeamID, totOverall, totType) SELECT 1, totPlayerID, totTeamID, 1000 - totOverall, totType FROM totals")
         WhenShown("frmReportOpts", Sub(f)
                                        CType(FindControl(f, "chkQB"), CheckBox).Checked = True
                                        CType(FindControl(f, "cmbSort"), ComboBox).SelectedIndex = 1
@@ -86,6 +88,7 @@ Public Class ReportTests
         ClickButton(rep, "btnPlayers")
         Dim qbs As List(Of String) = Names("SELECT p.last_name FROM totals t INNER JOIN player p ON p.player_id = t.totPlayerID INNER JOIN roster_player r ON r.player_id = p.player_id WHERE t.totLeagueID = 2 AND r.player_position = 'QB' ORDER BY t.totOverall DESC")
         Assert.Equal(qbs, qbs.OrderBy(Function(n) rep.wb.Text.IndexOf(n)).ToList())
+        Assert.All(qbs, Sub(n) Assert.Equal(rep.wb.Text.IndexOf(n), rep.wb.Text.LastIndexOf(n)))
         Assert.DoesNotContain("Wickersham", rep.wb.Text)
         ' Cheat sheet: down to the last kicker.
         ClickButton(rep, "btnCheatSheet")
@@ -103,8 +106,8 @@ Public Class ReportTests
     <Fact>
     Public Sub PlayersReportListsTeamDefensesInTheChosenOrder()
         Dim frm As TelriLio.frmParent = OpenScreen("frmHome", "DEMO")
-        ' League DEMO ranks team defenses; Summit Bay (6) ranks first.
-        Assert.Equal(6, TelriLio.modGlobal.cDatabase.Insert("INSERT INTO totals (totLeagueID, totPlayerID, totTeamID, totOverall, totType, totRankOrder) SELECT 1, team_id, team_id, team_id * 10, 'T', 7 - team_id FROM team"))
+        ' League DEMO ranks team defenses; Summit Bay (6) ranks first. IDP's reverse ranks stay out.
+        Assert.Equal(12, TelriLio.modGlobal.cDatabase.Insert("INSERT INTO totals (totLeagueID, totPlayerID, totTeamID, totOverall, totType, totRankOrder) SELECT leaLeagueID, team_id, team_id, iif(leaLeagueID = 1, team_id * 10, 65 - team_id * 10), 'T', 7 - team_id FROM team, league"))
         TelriLio.modGlobal.GetForm(frm, "frmReports")
         Dim rep As TelriLio.frmReports = CType(frm.frmCurrent, TelriLio.frmReports)
         WhenShown("frmReportOpts", Sub(f)

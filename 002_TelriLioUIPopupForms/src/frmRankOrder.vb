@@ -130,6 +130,7 @@ Friend Class frmRankOrder
         End If
 
         ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        If dgPlayers.CurrentRowIndex >= 0 Then For i As Integer = 0 To dgPlayers.BindingContext(dgPlayers.DataSource, dgPlayers.DataMember).Count - 1 : dgPlayers.UnSelect(i) : Next ' Mono keeps selected rows through the binding.
         dgPlayers.DataSource = Nothing
         dgPlayers.DataMember = cDS.Tables(0).TableName
         NumRows = cDS.Tables(0).Rows.Count

@@ -143,14 +143,14 @@ Friend Class frmDepthChart
         If SQL.R_NFLTeams(cDatabase, rs, sFields) Then
             If rs.HasRows Then
                 Me.cmbTeams.Items.Clear()
-                Do Until rs.Read = False
+                Do
                     sCity = rs.Item("city") & " "
                     sName = rs.Item("name")
                     ' The list text is the city and name joined by a space, and team_id is kept as
                     ' the value that PopulateGrid later queries with.
                     Me.cmbTeams.AddItem(i, sCity & sName, rs.Item("team_id"))
                     i = i + 1
-                Loop
+                Loop While rs.Read()
             End If
         End If
 

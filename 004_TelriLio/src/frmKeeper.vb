@@ -299,6 +299,7 @@ Friend Class frmKeeper
         End If
 
         ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        If dgPlayer.CurrentRowIndex >= 0 Then For i As Integer = 0 To dgPlayer.BindingContext(dgPlayer.DataSource, dgPlayer.DataMember).Count - 1 : dgPlayer.UnSelect(i) : Next ' Mono keeps selected rows through the binding.
         dgPlayer.DataSource = Nothing
         ' DataMember must be set before SetupPlayerGrid, because the table style takes its
         ' MappingName from it and is applied only when that name matches.
@@ -418,6 +419,7 @@ Friend Class frmKeeper
             Exit Sub
         End If
         ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        If dgAvail.CurrentRowIndex >= 0 Then For i As Integer = 0 To dgAvail.BindingContext(dgAvail.DataSource, dgAvail.DataMember).Count - 1 : dgAvail.UnSelect(i) : Next ' Mono keeps selected rows through the binding.
         dgAvail.DataSource = Nothing
         dgAvail.DataMember = rs.Tables(0).TableName
         NumRows = rs.Tables(0).Rows.Count

@@ -40,6 +40,8 @@ Namespace AxSHDocVw
 
         Public Sub Navigate2(ByVal url As Object)
             Dim sFile As String = CStr(url)
+            ' Mono's TextBox fails as it loses the focus when its text was replaced under a selection.
+            SelectionLength = 0
             If System.IO.File.Exists(sFile) Then
                 Text = System.Text.RegularExpressions.Regex.Replace(System.IO.File.ReadAllText(sFile), "<[^>]*>", "")
             Else

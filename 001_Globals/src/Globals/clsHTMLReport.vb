@@ -33,14 +33,14 @@ Public Class clsHTMLReport
         FileName = msFileName
     End Function
     ''' <summary>
-    ''' sPath is joined directly to "report.html", so it must end with a separator. An existing file
-    ''' is overwritten. Any error returns False.
+    ''' The file is "report.html" in the folder sPath. An existing file is overwritten. Any error
+    ''' returns False.
     ''' </summary>
     Function OpenFile(ByVal sPath As String) As Boolean
         '
         On Error GoTo ProcError
         '
-        msFileName = sPath & "report.html"
+        msFileName = IO.Path.Combine(sPath, "report.html")
         ' Create a new html file.
         sStream = New IO.StreamWriter(msFileName, False)
         OpenFile = True
