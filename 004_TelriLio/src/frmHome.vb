@@ -221,10 +221,10 @@ Friend Class frmHome
         ' This presets the dialog with the full path of the generated file.
         sd.FileName = msFileName
         sd.Filter = "Html Files (*.html)|*.html"
-        If sd.ShowDialog() = DialogResult.OK AndAlso sd.FileName <> msFileName Then
+        If sd.ShowDialog() = DialogResult.OK Then
             ' The generated file is copied rather than moved, so it stays available for another
             ' save. Overwrite is allowed because the dialog already asked about an existing
-            ' target; a file is not copied onto itself.
+            ' target.
             System.IO.File.Copy(msFileName, sd.FileName, True)
         End If
     End Sub

@@ -272,7 +272,7 @@ cleanup:
         HTML = New Globals.clsHTMLReport
 
         If sSelect <> "" Then
-            If Server.R_NFLPlayersForReport(cDatabase, oRead, bTeamDefOnly, "tot.totLeagueID = " & mlLeagueID & " AND" & sSelect, sPosition, sOrder) = False Then
+            If Server.R_NFLPlayersForReport(cDatabase, oRead, bTeamDefOnly, "tot.totLeagueID = ? AND" & sSelect, sPosition, sOrder, New Object() {mlLeagueID}) = False Then
                 GoTo cleanup
             End If
             If Not oRead.HasRows Then GoTo cleanup
@@ -330,7 +330,7 @@ cleanup:
             ' position fixed to "DEF".
             If bPlayer = True Then
 
-                If Server.R_NFLTeamsForReport(cDatabase, oRead, " AND tot.totLeagueID = " & mlLeagueID & sTeam) = False Then
+                If Server.R_NFLTeamsForReport(cDatabase, oRead, " AND tot.totLeagueID = ?" & sTeam, New Object() {mlLeagueID}) = False Then
                     GoTo cleanup
                 End If
 

@@ -331,13 +331,19 @@ Public Class clsDatabase
     End Function
 
     Public Function Read(ByRef reader As OleDb.OleDbDataReader, ByVal sql As String, _
-                         Optional ByVal sTableName As String = "") As Boolean
+                         Optional ByVal sTableName As String = "", Optional ByVal oValues() As Object = Nothing) As Boolean
 
         m_ErrorCount = 0 'reset error count
         Try
             cmd = New OleDb.OleDbCommand
             cmd.CommandText = sql
             cmd.Connection = conn
+            ' oValues fill the "?" markers of sql in order.
+            If oValues IsNot Nothing Then
+                For Each oValue As Object In oValues
+                    cmd.Parameters.Add(New OleDb.OleDbParameter With {.Value = oValue})
+                Next
+            End If
 
             If reader Is Nothing = False Then reader.Close()
             reader = cmd.ExecuteReader

@@ -387,7 +387,8 @@ Public Class clsSQL
     End Function
 
     Public Function R_NFLPlayersForReport(ByRef cDB As clsDatabase, ByRef reader As OleDb.OleDbDataReader, ByVal bTeamDefOnly As Boolean, _
-                                          ByVal sWhere As String, Optional ByVal sGroupBy As String = "", Optional ByVal sOrderBy As String = "") As Boolean
+                                          ByVal sWhere As String, Optional ByVal sGroupBy As String = "", Optional ByVal sOrderBy As String = "", _
+                                          Optional ByVal oValues() As Object = Nothing) As Boolean
 
         Dim sSQL As String = ""
 
@@ -413,13 +414,14 @@ Public Class clsSQL
                  IIf(sOrderBy = "", " ORDER BY r.player_position, tot.totOverall desc, bw.game_week", sOrderBy)
 
 
-        cDB.Read(reader, sSQL)
+        cDB.Read(reader, sSQL, "", oValues)
 
         Return (cDB.ErrorCount() = 0)
 
     End Function
 
-    Public Function R_NFLTeamsForReport(ByRef cDB As clsDatabase, ByRef reader As OleDb.OleDbDataReader, ByVal sOrderBy As String) As Boolean
+    Public Function R_NFLTeamsForReport(ByRef cDB As clsDatabase, ByRef reader As OleDb.OleDbDataReader, ByVal sOrderBy As String, _
+                                        Optional ByVal oValues() As Object = Nothing) As Boolean
 
         Dim sSQL As String = ""
 
@@ -436,7 +438,7 @@ Public Class clsSQL
                sOrderBy
 
 
-        cDB.Read(reader, sSQL)
+        cDB.Read(reader, sSQL, "", oValues)
 
         Return (cDB.ErrorCount() = 0)
 
