@@ -253,9 +253,12 @@ Public Class DraftTests
         ' The last computer team picks twice at the turn of the snake, then the user is up again.
         Assert.Equal(5, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftMock = 'Y'")))
         Assert.Equal(sUser, frm.lblTeam.Text)
+        ' Penwarden, the Gridiron Ghosts' round-10 keeper, is left out of the computer's choice.
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftPlayerID = 1040 AND dftTeamID <> 1")))
 
         ClickButton(frm, "btnMock")
         Assert.Equal("MOCK DRAFT", frm.btnMock.Caption)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftMock = 'Y'")))
         Assert.True(frm.btnStartDraft.Enabled)
         Assert.False(frm.lblTeam.Visible)
         Leave(frm)

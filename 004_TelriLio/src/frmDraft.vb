@@ -119,7 +119,7 @@ Partial Friend Class frmDraft
                 SetupTree()
                 tvTeam.Height = tvTeam.Height - lblTeam.Height
 
-                If Not clsSQL.D_TeamPlayerDraft(cDatabase, 0, "") Or Not clsSQL.D_DraftForMock(cDatabase, mlLeagueID) Then GoTo studBallerStop
+                If Not clsSQL.D_TeamPlayerDraft(cDatabase, 0, "") Or Not clsSQL.D_DraftForMock(cDatabase, mlLeagueID) Or Not clsSQL.A_TeamPlayerDraft(cDatabase, mlLeagueID) Then GoTo studBallerStop
 
                 ' Starts the pick chain; computer teams pick until a USER team is up or the draft
                 ' ends.
@@ -131,6 +131,7 @@ Partial Friend Class frmDraft
 
 ' One reset serves stop, validation failure and cancel. It also clears mbInDraft and mbFinished.
 studBallerStop:
+        clsSQL.D_DraftForMock(cDatabase, mlLeagueID)
         ' This leaves one empty entry, so UBound(arrMock) is 0.
         ReDim arrMock(0)
         mbMockDraft = False
@@ -229,12 +230,12 @@ studBallerStop:
     End Sub
 
     ''' <summary>
-    ''' Every activation shows the team strip. This overrides the choice Load made from
-    ''' leaTeamDefFlag, which GetPlayers relies on for tab 5.
+    ''' Every activation shows the strip that Load chose from leaTeamDefFlag, which GetPlayers
+    ''' relies on for tab 5.
     ''' </summary>
     Private Sub frmDraft_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
-        tsIndividual.Visible = False
-        tsTeam.Visible = True
+        tsIndividual.Visible = Not mbTeamOnly
+        tsTeam.Visible = mbTeamOnly
     End Sub
 
     Private Sub frmDraft_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
@@ -376,6 +377,7 @@ studBallerStop:
             If Not oReader.IsClosed Then oReader.Close()
             If clsSQL.F_SearchPlayers(cDatabase, oDataSet, bNoTeamReq, sSearch, sType) Then
                 ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+                If dgPlayer.VisibleRowCount > 0 Then dgPlayer.UnSelect(dgPlayer.CurrentRowIndex) ' Mono keeps a selected row through the binding.
                 dgPlayer.DataSource = Nothing
                 dgPlayer.DataMember = oDataSet.Tables(0).TableName
                 dgPlayer.DataSource = oDataSet.DefaultViewManager
@@ -962,6 +964,7 @@ studBallerExit:
             lblTeam.Text = ndeRoot.FirstNode.Text
             lblTeam.Visible = True
             lblTime.Text = msDraftTime
+            Timer1.Enabled = True
             mbSnakeDirection = False
         Else
             mlNextTeam = oReader("leaDraftPosition")
@@ -1176,6 +1179,7 @@ studBallerExit:
         End If
 
         ' Under Mono a grid bound again keeps no columns unless it is unbound first.
+        If dgPlayer.VisibleRowCount > 0 Then dgPlayer.UnSelect(dgPlayer.CurrentRowIndex) ' Mono keeps a selected row through the binding.
         dgPlayer.DataSource = Nothing
         dgPlayer.DataMember = oDataSet.Tables(0).TableName
         dgPlayer.DataSource = oDataSet.DefaultViewManager
@@ -1286,7 +1290,7 @@ studBallerStop:
     ''' </summary>
     Private Sub ScoutPlayerClick(ByVal sender As Object, ByVal e As DataGridButton.DataGridCellButtonClickEventArgs)
         If mbScoutClicked Then Exit Sub
-        If e.RowIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 OrElse IsDBNull(dgPlayer.Item(e.RowIndex, 3)) Then Exit Sub ' Mono's blank new row holds no player.
 
         mbScoutClicked = True
         BrowseStats.Show(cDatabase, dgPlayer.Item(e.RowIndex, 3), dgPlayer.Item(e.RowIndex, 4), mbInSeason, mlLeagueID)
@@ -1306,10 +1310,10 @@ studBallerStop:
         Dim sTag As String
 
         If mbAlreadyClicked Then Exit Sub
-        If e.RowIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 OrElse IsDBNull(dgPlayer.Item(e.RowIndex, 3)) Then Exit Sub ' Mono's blank new row holds no player.
 
         Dim arTags() As String
-        For lCount = 0 To ndeRoot.GetNodeCount(False)
+        For lCount = 0 To ndeRoot.GetNodeCount(False) - 1
             nodeTemp = ndeRoot.Nodes(lCount)
             sTag = nodeTemp.Tag
             arTags = sTag.Split(":")
