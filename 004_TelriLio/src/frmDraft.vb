@@ -377,7 +377,7 @@ studBallerStop:
             If Not oReader.IsClosed Then oReader.Close()
             If clsSQL.F_SearchPlayers(cDatabase, oDataSet, bNoTeamReq, sSearch, sType) Then
                 ' Under Mono a grid bound again keeps no columns unless it is unbound first.
-                If dgPlayer.VisibleRowCount > 0 Then dgPlayer.UnSelect(dgPlayer.CurrentRowIndex) ' Mono keeps a selected row through the binding.
+                If dgPlayer.CurrentRowIndex >= 0 Then For i As Integer = 0 To dgPlayer.BindingContext(dgPlayer.DataSource, dgPlayer.DataMember).Count - 1 : dgPlayer.UnSelect(i) : Next ' Mono keeps selected rows through the binding.
                 dgPlayer.DataSource = Nothing
                 dgPlayer.DataMember = oDataSet.Tables(0).TableName
                 dgPlayer.DataSource = oDataSet.DefaultViewManager
@@ -1179,7 +1179,7 @@ studBallerExit:
         End If
 
         ' Under Mono a grid bound again keeps no columns unless it is unbound first.
-        If dgPlayer.VisibleRowCount > 0 Then dgPlayer.UnSelect(dgPlayer.CurrentRowIndex) ' Mono keeps a selected row through the binding.
+        If dgPlayer.CurrentRowIndex >= 0 Then For i As Integer = 0 To dgPlayer.BindingContext(dgPlayer.DataSource, dgPlayer.DataMember).Count - 1 : dgPlayer.UnSelect(i) : Next ' Mono keeps selected rows through the binding.
         dgPlayer.DataSource = Nothing
         dgPlayer.DataMember = oDataSet.Tables(0).TableName
         dgPlayer.DataSource = oDataSet.DefaultViewManager
