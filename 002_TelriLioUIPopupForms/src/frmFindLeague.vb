@@ -65,6 +65,7 @@ Friend Class frmFindLeague
                 b = New DataGridTextBox
                 If c.GetType Is b.GetType = True Then
                     c.Enabled = False
+                    c.MaximumSize = New Size(1, 1) ' Mono gives a disabled box's clicks to the box, Windows to the grid: at 1 x 1 a cell's double-click reaches the grid.
                 End If
             Next
         End If

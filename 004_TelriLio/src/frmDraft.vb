@@ -392,6 +392,7 @@ studBallerStop:
                 For Each oText In dgPlayer.Controls
                     oTextBox = New DataGridTextBox
                     If oText.GetType Is oTextBox.GetType Then oText.Enabled = False
+                    If oText.GetType Is oTextBox.GetType Then oText.MaximumSize = New Size(1, 1) ' Mono gives a disabled box's clicks to the box, Windows to the grid: at 1 x 1 a cell's double-click reaches the grid.
                 Next
             End If
         End If
@@ -1202,6 +1203,7 @@ studBallerExit:
         For Each oText In dgPlayer.Controls
             oTextBox = New DataGridTextBox
             If oText.GetType Is oTextBox.GetType Then oText.Enabled = False
+            If oText.GetType Is oTextBox.GetType Then oText.MaximumSize = New Size(1, 1) ' Mono gives a disabled box's clicks to the box, Windows to the grid: at 1 x 1 a cell's double-click reaches the grid.
         Next
 
 studBallerStop:

@@ -261,6 +261,7 @@ Friend Class frmTeamSetup
                 Dim txt As New DataGridTextBox
                 If ctl.GetType Is txt.GetType Then
                     ctl.Enabled = False
+                    ctl.MaximumSize = New Size(1, 1) ' Mono gives a disabled box's clicks to the box, Windows to the grid: at 1 x 1 a cell's double-click reaches the grid.
                 End If
             Next
         End If
