@@ -131,7 +131,10 @@ Public Class clsAnalyzeStarters
 		' The first row of R_NextGameWeek gives the season and week that every later query uses.
 		' With no row, the method returns False.
 		If Not cSQL.R_NextGameWeek(mcDB, rs) Then GoTo EXIT_FUNCTION
-		If Not rs.HasRows Then GoTo EXIT_FUNCTION
+		If Not rs.HasRows Then
+			If Not rs.IsClosed Then rs.Close()
+			GoTo EXIT_FUNCTION
+		End If
 		
 		mnSeason = rs.Item("SEASON")
 		myGameWeek = rs.Item("GAME_WEEK")
@@ -854,6 +857,7 @@ EXIT_FUNCTION:
 		
 		If Not (cSQL.R_TeamRecord(mcDB, rs, mlPlayer1TeamID, mnSeason)) Then GoTo EXIT_FUNCTION
 		ldPlayer1_Win_Percent = CDec(rs.Item("WIN_PERCENT"))
+		If Not (rs.IsClosed) Then rs.Close()
 		
 		If Not (cSQL.R_TeamRecord(mcDB, rs, mlPlayer2TeamID, mnSeason)) Then GoTo EXIT_FUNCTION
 		ldPlayer2_Win_Percent = CDec(rs.Item("WIN_PERCENT"))
