@@ -448,7 +448,7 @@ Public Class clsAnalyzeTrades
                     If bSelected = True And cStartersFlag.StartDL = False Then
                         XStartPointsByPosition(dgTeam, dgCompare, cTotalPoints, _
                                             cNewTotal, cStarters.StartDL, _
-                                            lTeamID, "DL, DE")
+                                            lTeamID, "DE, DT")
                         cStartersFlag.StartDL = True
                     End If
                 Case "LB"
@@ -502,7 +502,7 @@ Public Class clsAnalyzeTrades
         If cStartersFlag.StartDL = False Then
             XStartPointsByPositionNotPartOfTrade(dgTeam, dgCompare, cTotalPoints, _
                                                     cNewTotal, cStarters.StartDL, _
-                                                    lTeamID, "DE, DL")
+                                                    lTeamID, "DE, DT")
         End If
         If cStartersFlag.StartLB = False Then
             XStartPointsByPositionNotPartOfTrade(dgTeam, dgCompare, cTotalPoints, _
@@ -553,13 +553,13 @@ Public Class clsAnalyzeTrades
         ' below, are the players it receives.
         For iLoop = 0 To (mlTeamRows - 1)
             bSelected = CBool(dgTeam.Item(iLoop, 0))
-            If bSelected = False And dgTeam.Item(iLoop, 3) = sPosition Then
+            If bSelected = False And XIsPosition(dgTeam.Item(iLoop, 3), sPosition) Then
                 sPlayers = sPlayers & ", " & dgTeam.Item(iLoop, 5)
             End If
         Next
         For iLoop = 0 To (mlCompareRows - 1)
             bSelected = CBool(dgCompare.Item(iLoop, 0))
-            If bSelected = True And dgCompare.Item(iLoop, 3) = sPosition Then
+            If bSelected = True And XIsPosition(dgCompare.Item(iLoop, 3), sPosition) Then
                 sPlayers = sPlayers & ", " & dgCompare.Item(iLoop, 5)
             End If
         Next
@@ -627,13 +627,13 @@ Public Class clsAnalyzeTrades
 
         sPlayers = ""
         For iLoop = 0 To (mlTeamRows - 1)
-            If dgTeam.Item(iLoop, 3) = sPosition Then
+            If XIsPosition(dgTeam.Item(iLoop, 3), sPosition) Then
                 sPlayers = sPlayers & ", " & dgTeam.Item(iLoop, 5)
             End If
         Next
         For iLoop = 0 To (mlCompareRows - 1)
             bSelected = CBool(dgCompare.Item(iLoop, 0))
-            If bSelected = True And dgCompare.Item(iLoop, 3) = sPosition Then
+            If bSelected = True And XIsPosition(dgCompare.Item(iLoop, 3), sPosition) Then
                 sPlayers = sPlayers & ", " & dgCompare.Item(iLoop, 5)
             End If
         Next
@@ -773,5 +773,11 @@ Public Class clsAnalyzeTrades
         Me.cTradeTotal.TotalLB = 0
         Me.cTradeTotal.TotalDB = 0
     End Sub
+    ''' <summary>
+    ''' True when the grid's position code is one of the codes in sPosition, such as "CB" in "CB, S".
+    ''' </summary>
+    Private Function XIsPosition(ByVal sCode As String, ByVal sPosition As String) As Boolean
+        Return Array.IndexOf(Split(sPosition, ", "), sCode) >= 0
+    End Function
 End Class
 End Namespace

@@ -184,7 +184,7 @@ Public Class clsSQL
                     "ON t.totPlayerID = rp.player_ID) " & _
                     "INNER JOIN draft as d " & _
                     "ON t.totPlayerID = d.dftPlayerID) " & _
-                    "WHERE  d.dftType = 'P' AND d.dftMock = 'N' AND d.dftTeamID = " & lTeamID & " AND rp.player_Position = " & cDB.Tick(sPosition) & " AND t.totLeagueID = " & lLeagueID & " AND d.dftLeagueID = " & lLeagueID & " " & _
+                    "WHERE  d.dftType = 'P' AND d.dftMock = 'N' AND d.dftTeamID = " & lTeamID & " AND rp.player_Position IN (" & Replace(cDB.Tick(sPosition), ", ", "', '") & ") AND t.totLeagueID = " & lLeagueID & " AND d.dftLeagueID = " & lLeagueID & " " & _
                     "ORDER BY t.totOverall desc"
 
         Else
