@@ -172,7 +172,7 @@ Public Class clsDatabase
             End While
             Return colTables
         Finally
-            rst.Close()
+            If Not rst Is Nothing Then rst.Close()
         End Try
     End Function
     ''' <summary>
@@ -193,7 +193,7 @@ Public Class clsDatabase
             rst.Read()
             Return (rst.GetInt32(0))
         Finally
-            rst.Close()
+            If Not rst Is Nothing Then rst.Close()
         End Try
     End Function
     Private Function XDBCreateDate(ByRef myConn As OleDb.OleDbConnection) As Date
@@ -467,6 +467,8 @@ Public Class clsDatabase
         Dim regKey As RegistryKey = rootKey.OpenSubKey("Software", True)
         Dim ppzKey As RegistryKey = regKey.CreateSubKey("TelriLio")
         ppzKey.SetValue("TelriLio", TelriLio.PPZApplication.DatabasePath)
+        ppzKey.Close()
+        regKey.Close()
     End Function
 End Class
 End Namespace
