@@ -101,17 +101,20 @@ Public Class clsDraft
                 ' This assigns rather than adds, replacing the total left by the previous
                 ' RankPlayer or RankTeam call on this instance.
                 mtPlayerInfo.Points = XCalculateFlatPoints(dataFlat, dataPlayerInfo)
+            Else
+                mtPlayerInfo.Points = 0
             End If
             If XGetScoreTierValues(dataTier, sPosition) Then
                 ' Adds the weighted tier points to the flat score through the ByRef argument.
                 XCheckScoreTier(dataTier, lPlayerID, sPosition, mtPlayerInfo.Points)
             End If
+
+            ' msPosition is set only after both rule lookups, so the next call with the same position
+            ' reuses dataFlat and dataTier instead of querying again. Setting it earlier would make
+            ' this call treat the old position's rules as already loaded for the new position.
+            msPosition = sPosition
         End If
 
-        ' msPosition is set only after both rule lookups, so the next call with the same position
-        ' reuses dataFlat and dataTier instead of querying again. Setting it earlier would make
-        ' this call treat the old position's rules as already loaded for the new position.
-        msPosition = sPosition
         InsertTotals()
     End Sub
 
@@ -130,15 +133,18 @@ Public Class clsDraft
         If XGetTeamInfo(data, lTeamID) Then
             If XGetScoreFlatValues(dataFlat, "DEF") Then
                 mtPlayerInfo.Points = XCalculateFlatPoints(dataFlat, data)
+            Else
+                mtPlayerInfo.Points = 0
             End If
             If XGetScoreTierValues(dataTier, "DEF") Then
                 XCheckScoreTier(dataTier, lTeamID, "DEF", mtPlayerInfo.Points)
             End If
+
+            ' As in RankPlayer, this is set after the lookups so the next team reuses the cached "DEF"
+            ' rules.
+            msPosition = "DEF"
         End If
 
-        ' As in RankPlayer, this is set after the lookups so the next team reuses the cached "DEF"
-        ' rules.
-        msPosition = "DEF"
         InsertTotals()
     End Sub
 
@@ -310,7 +316,7 @@ Public Class clsDraft
     End Function
 
     ''' <summary>
-    ''' Reads the season list once per instance. Once dataYear holds a table, later calls return
+    ''' Reads the season list once per instance. Once dataYear holds a table with rows, later calls return
     ''' immediately without querying. Row order matters, because XCheckScoreTier weights row 0 with
     ''' YEAR1. The result is Nothing when the query fails or returns no rows, and the callers' Not
     ''' tests treat that as failure.
@@ -318,7 +324,7 @@ Public Class clsDraft
     Private Function XGetLast3Seasons(ByRef data As DataSet)
         Dim cSQL As clsSQL
 
-        If data.Tables.Count > 0 Then
+        If data.Tables.Count > 0 AndAlso data.Tables(0).Rows.Count > 0 Then
             XGetLast3Seasons = True
             Exit Function
         End If
