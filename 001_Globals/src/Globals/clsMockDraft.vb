@@ -57,10 +57,10 @@ Public Class clsMockDraft
             End If
         End If
         ValidateMockDraft = 0
+Done:
         If Not rsData Is Nothing Then If Not rsData.IsClosed Then rsData.Close()
         rsData = Nothing
         clsSQL = Nothing
-Done:
     End Function
     ''' <summary>
     ''' Returns False when the query fails, when no order rows exist, or on any read error; an error
