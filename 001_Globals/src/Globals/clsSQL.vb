@@ -155,7 +155,7 @@ Public Class clsSQL
 
     Public Function R_TotalPointsForSelectedDefenses(ByRef cDB As clsDatabase, ByRef reader As OleDb.OleDbDataReader, ByRef lLeagueID As Integer, ByVal sPlayers As String, Optional ByVal lTop As Integer = 0) As Boolean
 
-        Dim sSQL As String = "SELECT totOverall as TOTAL_POINTS FROM totals WHERE totPlayerID IN" & sPlayers & " AND totLeagueID = " & lLeagueID & " AND totType = 'T'  ORDER BY totOverall desc"
+        Dim sSQL As String = "SELECT " & IIf(lTop > 0, "TOP " & lTop, "") & " totOverall as TOTAL_POINTS FROM totals WHERE totPlayerID IN" & sPlayers & " AND totLeagueID = " & lLeagueID & " AND totType = 'T'  ORDER BY totOverall desc"
         cDB.Read(reader, sSQL)
 
         Return (cDB.ErrorCount = 0)
@@ -881,11 +881,11 @@ Public Class clsSQL
                "WHERE r.season = (SELECT Max(s.season) AS season FROM season AS s) AND r.player_position NOT IN ('C','G','T','P','KR') " & _
                IIf(bTeamDefOnly, "AND r.player_position NOT IN ('DE','DT','LB','S','CB') ", " ") & _
                IIf(sPlayerWhere <> "", " AND " & sPlayerWhere, "") & _
-               " ORDER BY p.last_name, p.first_name "
+               IIf(sTeamWhere.Length > 0, " ", " ORDER BY p.last_name, p.first_name ")
 
         If sTeamWhere.Length > 0 Then
             sSQL &= "UNION SELECT t.team_ID as player_ID, t.city as first_name,  'DEF' as player_position, " & _
-                    "t.name as last_name, t.alias as alias, 'DRAFT' as btnDraft FROM team AS t " & _
+                    "t.name as last_name, t.alias as alias, 'SCOUT' as btnScout, 'DRAFT' as btnDraft FROM team AS t " & _
                     "WHERE " & sTeamWhere & " ORDER BY last_name, first_name"
         End If
 
