@@ -4,6 +4,7 @@ Public Class AboutTelriLio
         frm.AboutTelriLio(cDB)
         ' Runs only after the About dialog's ShowDialog call has returned.
         frm.Close()
+        frm.Dispose()
         frm = Nothing
     End Sub
 End Class
