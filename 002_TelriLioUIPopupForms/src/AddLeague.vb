@@ -6,6 +6,7 @@ Public Class AddLeague
         Dim frm As New frmAddLeague
         Show = frm.AddLeague(cDB, lLeagueID, sName)
         frm.Close()
+        frm.Dispose()
         frm = Nothing
     End Function
 End Class
