@@ -10,7 +10,7 @@ Public Class ReportOptions
         Dim frmTemp As New frmReportOpts
         ' The ByRef arguments are passed straight through so the form method can write chosen
         ' options back to the caller.
-        frmTemp.ReportOptions(sWhere, sGroup, sTeamOrder, bTeamOnly, sOrder)
+        Show = frmTemp.ReportOptions(sWhere, sGroup, sTeamOrder, bTeamOnly, sOrder)
         frmTemp.Close()
         frmTemp = Nothing
     End Function
