@@ -79,12 +79,13 @@ Partial Friend Class frmAddLeague
         If oSQL.R_League(mcDB, oRS, "leaLeagueID", 0, txtCode.Text, txtName.Text) Then
             If oRS.HasRows Then
                 TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("This league already exists.  Either login to this league or enter a new league.")
+                oRS.Close()
                 Exit Function
             End If
         End If
 
         ' The reader must be closed before the connection runs the next query.
-        oRS.Close()
+        If oRS IsNot Nothing Then oRS.Close()
 
         'add the new league
         If oSQL.R_NextLeagueID(mcDB, oRS) Then
@@ -106,6 +107,7 @@ Partial Friend Class frmAddLeague
             End If
         End If
 
+        If oRS IsNot Nothing AndAlso Not oRS.IsClosed Then oRS.Close()
         oRS = Nothing
     End Function
 
