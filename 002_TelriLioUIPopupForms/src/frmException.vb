@@ -123,6 +123,7 @@ Partial Public Class frmException
 
             oSW.Write(oInFile.ReadToEnd())
             oSW.Close()
+            WReq.GetResponse().Close()
 
             oInFile.Close()
             oFile.Close()
@@ -137,6 +138,8 @@ Partial Public Class frmException
             oSW = Nothing
             WReq = Nothing
             oUri = Nothing
+            If oInFile IsNot Nothing Then oInFile.Close()
+            If oFile IsNot Nothing Then oFile.Close()
             oInFile = Nothing
             oFile = Nothing
             xWriter = Nothing
