@@ -8,6 +8,7 @@ Friend Class frmFindLeague
     Private mcDB As Globals.clsDatabase
     Private mlLeagueID As Integer
     Private msName As String
+    Private mbSelected As Boolean
 
     ''' <summary>
     ''' If the user cancels, the ID and name come back as they were passed in, because the fields
@@ -17,6 +18,7 @@ Friend Class frmFindLeague
         mcDB = cDB
         mlLeagueID = lLeagueID
         msName = sName
+        mbSelected = False
 
         PopulateGrid()
 
@@ -24,6 +26,7 @@ Friend Class frmFindLeague
 
         lLeagueID = mlLeagueID
         sName = msName
+        BrowseLeague = mbSelected
     End Function
 
     Private Sub btnCancel_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -70,7 +73,7 @@ Friend Class frmFindLeague
             Next
         End If
 
-        If oDS.Tables(0).Rows.Count > 0 Then
+        If Not oDS Is Nothing AndAlso oDS.Tables(0).Rows.Count > 0 Then
             ' Highlight the current row so a selection is visible when the dialog opens.
             dgLeague.Select(dgLeague.CurrentRowIndex)
         End If
@@ -123,6 +126,7 @@ Friend Class frmFindLeague
         mlLeagueID = dgLeague(dgLeague.CurrentRowIndex, 0)
         ' Column 0 is leaLeagueID and column 1 is leaName, following the order in sCols.
         msName = dgLeague(dgLeague.CurrentRowIndex, 1)
+        mbSelected = True
 
         Me.Hide()
     End Sub
