@@ -241,6 +241,19 @@ ErrorHandler:
         Dim ts1 As New DataGridTableStyle
         Dim TextCol As DataGridTextBoxColumn
         Dim btnDel As DataGridButton.DataGridButtonColumn
+        Dim oldTs As DataGridTableStyle
+        Dim oldCol As DataGridColumnStyle
+        Dim oldBtn As DataGridButton.DataGridButtonColumn
+
+        For Each oldTs In dg.TableStyles
+            For Each oldCol In oldTs.GridColumnStyles
+                If TypeOf oldCol Is DataGridButton.DataGridButtonColumn Then
+                    oldBtn = CType(oldCol, DataGridButton.DataGridButtonColumn)
+                    RemoveHandler dg.MouseDown, AddressOf oldBtn.HandleMouseDown
+                    RemoveHandler dg.MouseUp, AddressOf oldBtn.HandleMouseUp
+                End If
+            Next
+        Next
 
         dg.TableStyles.Clear()
 
