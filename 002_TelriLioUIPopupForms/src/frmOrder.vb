@@ -11,6 +11,7 @@ Partial Friend Class frmOrder
     Private NumOrderRows As Long
     Private mbIsReal As Boolean
     Private mbAlreadyDeleted As Boolean
+    Private mOrderBtnCol As DataGridButton.DataGridButtonColumn
 
 
     ''' <summary>
@@ -91,7 +92,10 @@ Partial Friend Class frmOrder
             If exists = False Then
                 ' Each pick is appended at the next position, and the reload raises NumOrderRows,
                 ' which moves the loop toward its end.
-                cSQL.A_DraftOrder(mcDB, CLng(mlLeague), dgTeam(TeamRow, 1), CLng(NumOrderRows + 1), CStr(IIf(mbIsReal, "R", "M")), False)
+                If cSQL.A_DraftOrder(mcDB, CLng(mlLeague), dgTeam(TeamRow, 1), CLng(NumOrderRows + 1), CStr(IIf(mbIsReal, "R", "M")), False) = False Then
+                    TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Error adding team " & dgTeam(TeamRow, 0) & " to draft order.")
+                    Exit Do
+                End If
                 PopulateOrderGrid()
             End If
             exists = False
@@ -384,6 +388,11 @@ Partial Friend Class frmOrder
 
 
         'Delete button column
+        If Not mOrderBtnCol Is Nothing Then
+            RemoveHandler mOrderBtnCol.CellButtonClicked, AddressOf DeleteButtonClick
+            RemoveHandler dgOrder.MouseDown, AddressOf mOrderBtnCol.HandleMouseDown
+            RemoveHandler dgOrder.MouseUp, AddressOf mOrderBtnCol.HandleMouseUp
+        End If
         btnColAdd = New DataGridButton.DataGridButtonColumn(3)
         btnColAdd.HeaderText = ""
         btnColAdd.MappingName = "btnDelete"
@@ -392,6 +401,7 @@ Partial Friend Class frmOrder
         AddHandler btnColAdd.CellButtonClicked, AddressOf DeleteButtonClick
         AddHandler dgOrder.MouseDown, AddressOf btnColAdd.HandleMouseDown
         AddHandler dgOrder.MouseUp, AddressOf btnColAdd.HandleMouseUp
+        mOrderBtnCol = btnColAdd
 
         ts.GridColumnStyles.Add(btnColAdd)
 
