@@ -15,6 +15,7 @@ Public Class frmPDASetup
     Private mcDB As Globals.clsDatabase
     Private mcPDA As Globals.clsDatabase
     Private mlLeague As Long
+    Private mbBusy As Boolean
 
     ''' <summary>
     ''' cDB is kept as given and used for every desktop read and write; the handheld connection is
@@ -35,6 +36,7 @@ Public Class frmPDASetup
     Private Sub btnOK_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         ' Hiding the form ends the ShowDialog call in PDASetup.
+        If mbBusy Then Exit Sub
         Me.Hide()
 
     End Sub
@@ -42,12 +44,15 @@ Public Class frmPDASetup
     Private Sub btnDesktop_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnDesktop.Click
 
         Dim eRet As TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxResult
+        If mbBusy Then Exit Sub
 
         eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Are you sure you want to overwrite desktop with handheld data", TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxStyle.YesNo)
         If eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxResult.Yes Then
 
             prgTable.Visible = True
             prgTable.Text = "PREPARING INSTALL TO DESKTOP... "
+            mbBusy = True
+            Try
 
             ' Draft goes before league; if the draft step fails, the league step is not run.
             If Not InstallDraftToDesktop() Then
@@ -62,6 +67,9 @@ Public Class frmPDASetup
             prgTable.BarValue = 0
             prgTable.Visible = False
             eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Data has been transferred successfully.")
+            Finally
+                mbBusy = False
+            End Try
 
         End If
     End Sub
@@ -69,12 +77,15 @@ Public Class frmPDASetup
     Private Sub btnHandheld_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnHandheld.Click
 
         Dim eRet As TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxResult
+        If mbBusy Then Exit Sub
 
         eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Are you sure you want to overwrite handheld with desktop data", TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxStyle.YesNo)
         If eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBoxResult.Yes Then
 
             prgTable.Visible = True
             prgTable.Text = "PREPARING INSTALL TO HANDHELD... "
+            mbBusy = True
+            Try
 
             ' The steps run in this order and stop at the first failure; earlier steps are not
             ' undone here.
@@ -103,6 +114,9 @@ Public Class frmPDASetup
             prgTable.Visible = False
             ' The handheld side only finishes after the user runs a HotSync.
             eRet = TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Please HotSync your Palm to complete the synchronization procress.")
+            Finally
+                mbBusy = False
+            End Try
         End If
 
     End Sub
