@@ -19,6 +19,8 @@ Friend Class frmRankOrder
     Private mlIndex As Long
     Private msPosition As String
 
+    Private mcButton As DataGridButton.DataGridButtonColumn
+
     Dim mcDraft As Globals.clsDraft
 
     ''' <summary>
@@ -156,6 +158,13 @@ Friend Class frmRankOrder
         Dim cText As DataGridTextBoxColumn
         Dim cButton As DataGridButton.DataGridButtonColumn
 
+        If Not mcButton Is Nothing Then
+            RemoveHandler mcButton.CellButtonClicked, AddressOf UpdateButtonClick
+            RemoveHandler dgPlayers.MouseDown, AddressOf mcButton.HandleMouseDown
+            RemoveHandler dgPlayers.MouseUp, AddressOf mcButton.HandleMouseUp
+            mcButton = Nothing
+        End If
+
         dgPlayers.TableStyles.Clear()
 
         cTableStyle.MappingName = dgPlayers.DataMember
@@ -209,6 +218,7 @@ Friend Class frmRankOrder
         ' The button column gets the grid's mouse events to detect its clicks.
         AddHandler dgPlayers.MouseDown, AddressOf cButton.HandleMouseDown
         AddHandler dgPlayers.MouseUp, AddressOf cButton.HandleMouseUp
+        mcButton = cButton
         cTableStyle.GridColumnStyles.Add(cButton)
 
         cText = New DataGridTextBoxColumn
@@ -252,16 +262,16 @@ Friend Class frmRankOrder
 
     Private Sub UpdateButtonClick(ByVal sender As Object, ByVal e As DataGridButton.DataGridCellButtonClickEventArgs)
 
-        If Not IsNumeric(dgPlayers(e.RowIndex, 3)) Then
-            TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Please enter a valid number for the rank.")
-            Exit Sub
-        End If
-
         If dgPlayers.Visible And dgPlayers.VisibleColumnCount > 0 Then
             Dim cColStyle As DataGridColumnStyle = dgPlayers.TableStyles(0).GridColumnStyles(dgPlayers.CurrentCell.ColumnNumber)
             ' This commits the text still being typed into the row, so the rank read below is the
             ' edited value.
             Me.dgPlayers.EndEdit(cColStyle, dgPlayers.CurrentCell.RowNumber, False)
+        End If
+
+        If Not IsNumeric(dgPlayers(e.RowIndex, 3)) Then
+            TelriLio.UI.PopupForms.MessageBox.PPZMessageBox.Show("Please enter a valid number for the rank.")
+            Exit Sub
         End If
 
         ' The column numbers follow the order SetupPlayerGrid adds its styles: 3 is the rank, 5
