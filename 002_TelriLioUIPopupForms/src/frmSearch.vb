@@ -31,7 +31,7 @@ Partial Friend Class frmSearch
         ' Index 0 is the blank entry, meaning no team filter.
         If cmbTeam.SelectedIndex > 0 Then
             ' sTeamWhere is set only when no player fields were filled in.
-            If (sPlayerWhere.Length < 1) Then
+            If (Len(sPlayerWhere) < 1) Then
                 sTeamWhere = "t.Team_ID = " & CType(cmbTeam.DBTextSelected, Integer)
             End If
             sPlayerWhere = IIf(Len(sPlayerWhere) > 0, sPlayerWhere & " AND ", "") & "r.Team_ID = " & CType(cmbTeam.DBTextSelected, Integer)
