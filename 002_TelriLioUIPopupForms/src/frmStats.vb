@@ -516,7 +516,7 @@ Friend Class frmStats
             ' Shows the file just written in the embedded browser.
             Call wb.Navigate2(mcHTML.FileName)
         End If
-        Call reader.Close()
+        If Not reader Is Nothing Then Call reader.Close()
         reader = Nothing
 
     End Sub
@@ -567,7 +567,7 @@ Friend Class frmStats
             mcHTML.HTMLFooter()
             Call wb.Navigate2(mcHTML.FileName)
         End If
-        Call reader.Close()
+        If Not reader Is Nothing Then Call reader.Close()
         reader = Nothing
 
     End Sub
@@ -604,7 +604,7 @@ Friend Class frmStats
             mcHTML.HTMLFooter()
             Call wb.Navigate2(mcHTML.FileName)
         End If
-        Call reader.Close()
+        If Not reader Is Nothing Then Call reader.Close()
         reader = Nothing
 
     End Sub
