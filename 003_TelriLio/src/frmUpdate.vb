@@ -104,8 +104,8 @@ Friend Class frmUpdate
             End While
 
             ' Analyze result.
-            If sResult.ToUpper() <> "TRUE" Then
-                If sResultMessage.Length = 0 Then
+            If sResult Is Nothing OrElse sResult.ToUpper() <> "TRUE" Then
+                If sResultMessage Is Nothing OrElse sResultMessage.Length = 0 Then
                     PPZMessageBox.Show("Invalid response from the stat update server.")
                 Else
                     PPZMessageBox.Show(sResultMessage)
@@ -148,6 +148,7 @@ Friend Class frmUpdate
             PPZMessageBox.Show("Failed getting a response from the stat update server." & vbCrLf & ex.Message)
             Return False
         Finally
+            If Not x Is Nothing Then x.Close()
             x = Nothing
         End Try
     End Function
