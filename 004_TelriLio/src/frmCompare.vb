@@ -437,6 +437,7 @@ ShowResults:
 	
 	Private Sub XResetTeam(ByVal bResetComboBox As Boolean)
 		If bResetComboBox Then cmbTeam.SelectedIndex = -1
+		mlRow = -1
 		lblTeam.Text = ""
 		pbAnalysis.Visible = False
 	End Sub
@@ -500,7 +501,7 @@ ShowResults:
             End If
         Else
             'both
-            PopulateCompareGrid()
+            If cmbTeam.SelectedIndex >= 0 Then PopulateCompareGrid()
         End If
 
         ' Runs on every path, including the error messages, where rReader may still be Nothing.
@@ -586,8 +587,13 @@ ShowResults:
         If ds.Tables(0).Rows.Count > 0 Then
             dg.Select(dg.CurrentRowIndex)
             dg.Visible = True
-            cDraft.PopulateProjectedGrid(dgPlayerTeam, dg.Item(dg.CurrentRowIndex, 3), dg.Item(dg.CurrentRowIndex, 5))
-            lblTeam.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 1) & " " & dgTeam.Item(dgTeam.CurrentRowIndex, 2)
+            If dg.Name = "dgTeam" Then
+                cDraft.PopulateProjectedGrid(dgPlayerTeam, dg.Item(dg.CurrentRowIndex, 3), dg.Item(dg.CurrentRowIndex, 5))
+                lblTeam.Text = dgTeam.Item(dgTeam.CurrentRowIndex, 1) & " " & dgTeam.Item(dgTeam.CurrentRowIndex, 2)
+            Else
+                cDraft.PopulateProjectedGrid(dgComparePlayer, dg.Item(dg.CurrentRowIndex, 3), dg.Item(dg.CurrentRowIndex, 5))
+                lblCompare.Text = dg.Item(dg.CurrentRowIndex, 1) & " " & dg.Item(dg.CurrentRowIndex, 2)
+            End If
         End If
 		
 		cSQL = Nothing
