@@ -221,7 +221,7 @@ Friend Class frmHome
         ' This presets the dialog with the full path of the generated file.
         sd.FileName = msFileName
         sd.Filter = "Html Files (*.html)|*.html"
-        If sd.ShowDialog() = DialogResult.OK Then
+        If sd.ShowDialog() = DialogResult.OK AndAlso Not String.Equals(System.IO.Path.GetFullPath(sd.FileName), System.IO.Path.GetFullPath(msFileName), StringComparison.OrdinalIgnoreCase) Then
             ' The generated file is copied rather than moved, so it stays available for another
             ' save. Overwrite is allowed because the dialog already asked about an existing
             ' target.
@@ -234,7 +234,7 @@ Friend Class frmHome
     ''' Save and Print once the browser shows a new report.
     ''' </summary>
     Private Sub wb_NavigateComplete2(ByVal eventSender As System.Object, ByVal eventArgs As AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event) Handles wb.NavigateComplete2
-        btnSave.Enabled = True
+        btnSave.Enabled = Not String.IsNullOrEmpty(msFileName)
         btnPrint.Enabled = True
     End Sub
 #End Region
