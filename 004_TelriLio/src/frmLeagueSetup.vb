@@ -177,8 +177,8 @@ ErrHandler:
             If db.R_League(cDatabase, reader, "*", mlLeagueID, "", "") Then
                 If reader.HasRows Then
                     PopulateFields(reader)
-                    reader.Close()
                 End If
+                reader.Close()
             End If
         End If
 
@@ -324,8 +324,8 @@ ErrHandler:
             If db.R_League(cDatabase, reader, "*", mlLeagueID, "", "") Then
                 If reader.HasRows Then
                     PopulateFields(reader)
-                    reader.Close()
                 End If
+                reader.Close()
             End If
         End If
 
