@@ -189,13 +189,14 @@ Friend Class frmParent
     'CHECK TO SEE IF THE PDA APPLICATION IS INSTALLED ON USER COMP.
     Private Function XCheckPDARegistryKey() As Boolean
         Dim bSetup As Boolean
-        Dim registryKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\TelriLio", True)
 
         Try
-            ' A missing key or value, or any text other than exactly "True", gives False; a
-            ' missing key raises inside the Try and is caught.
-            bSetup = CBool(IIf(registryKey.GetValue("PDAsetup", "False") = "True", True, False))
-            Return bSetup
+            Using registryKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\TelriLio", False)
+                ' A missing key or value, or any text other than exactly "True", gives False; a
+                ' missing key raises inside the Try and is caught.
+                bSetup = CBool(IIf(registryKey.GetValue("PDAsetup", "False") = "True", True, False))
+                Return bSetup
+            End Using
         Catch ex As Exception
             Return False
         End Try
