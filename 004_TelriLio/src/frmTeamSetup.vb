@@ -164,8 +164,8 @@ Friend Class frmTeamSetup
             If rs.HasRows Then
                 lblLeagueTitle.Text = rs("leaName")
             End If
+            rs.Close()
         End If
-        rs.Close()
 
         rs = Nothing
         mcSQL = Nothing
@@ -227,8 +227,8 @@ Friend Class frmTeamSetup
                 ' If the league is not found, nothing is shown as owed.
                 txtStill.Text = 0
             End If
+            rs.Close()
         End If
-        rs.Close()
 
         rs = Nothing
         mcSQL = Nothing
@@ -266,7 +266,7 @@ Friend Class frmTeamSetup
             Next
         End If
 
-        If ds.Tables(0).Rows.Count > 0 Then
+        If Not ds Is Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
             dgTeam.Select(dgTeam.CurrentRowIndex)
         End If
 
