@@ -31,7 +31,7 @@ Public Class DataGridImageCell
     Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
         Dim o As Object = MyBase.GetColumnValueAtRow(source, rowNum)
         ' A null value leaves the cell unpainted, including its background.
-        If o IsNot Nothing Then
+        If o IsNot Nothing AndAlso Not IsDBNull(o) Then
 
             ' Fix truncates toward zero, so a value of 2.7 selects image 2.
             Dim index As Integer = CInt(Fix(o))
