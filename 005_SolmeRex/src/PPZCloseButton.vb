@@ -74,35 +74,41 @@ Public Class PPZCloseButton
 
     End Sub
 
+    Private Sub ShowImage(ByVal index As Integer)
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
+        PictureBox1.Image = imgList.Images(index)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+
     ''' <summary>
     ''' Any mouse button raises Click on release, and the hover image is shown afterwards.
     ''' </summary>
     Private Sub PictureBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
 
-        PictureBox1.Image = imgList.Images(1)
+        ShowImage(1)
 
         RaiseEvent Click(Me, New EventArgs)
     End Sub
 
     Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
-        PictureBox1.Image = imgList.Images(2)
+        ShowImage(2)
     End Sub
 
     Private Sub PictureBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
-        PictureBox1.Image = imgList.Images(1)
+        ShowImage(1)
     End Sub
 
 
     Private Sub PictureBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseLeave
-        PictureBox1.Image = imgList.Images(0)
+        ShowImage(0)
     End Sub
 
     Private Sub PPZButton_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
-        PictureBox1.Image = imgList.Images(1)
+        ShowImage(1)
     End Sub
 
     Private Sub PPZButton_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LostFocus
-        PictureBox1.Image = imgList.Images(0)
+        ShowImage(0)
     End Sub
 
 End Class
