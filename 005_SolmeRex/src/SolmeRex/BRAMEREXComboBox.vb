@@ -81,7 +81,7 @@ Public Class PPZComboBox
     Public Sub RemoveItem(ByVal ID As Integer)
         ' ID is used as a list position, not matched against stored IDs. Positions past the end
         ' are ignored.
-        If ID >= Me.Items.Count Then Exit Sub
+        If ID < 0 OrElse ID >= Me.Items.Count Then Exit Sub
 
         Dim Value As ComboBoxType = CType(Me.Items(ID), ComboBoxType)
         ' Remove compares structures by field values, so an earlier item with identical fields is
