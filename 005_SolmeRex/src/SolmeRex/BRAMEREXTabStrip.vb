@@ -134,6 +134,7 @@ Public Class PPZTabStrip
             ' Values below 1 are ignored, so the strip always keeps at least one tab.
             If Value < 1 Then Exit Property
             m_Tabs = Value
+            If m_Index > m_Tabs - 1 Then m_Index = 0
             ' ReDim Preserve keeps existing captions and keys. New slots are Nothing, and
             ' shrinking drops the tail.
             ReDim Preserve arrText(m_Tabs - 1)
@@ -208,7 +209,7 @@ Public Class PPZTabStrip
     Public Sub SetTabPage(ByVal Index As Integer, ByVal sCaption As String, ByVal sKey As String)
         If Index < 0 Then Exit Sub
         ' Indices outside the arrays are ignored silently.
-        If (UBound(arrText) < Index) Or (UBound(arrKey) < Index) Then Exit Sub
+        If (UBound(arrText) < Index) Or (UBound(arrKey) < Index) Or (Index >= m_Tabs) Then Exit Sub
         ' Both the label and the backing arrays are updated, so a later rebuild keeps the change.
         Me.Controls(Index).Text = sCaption
         Me.Controls(Index).Tag = sKey
@@ -248,7 +249,7 @@ Public Class PPZTabStrip
         If Me.Controls.Count < 1 Then Exit Sub
         ' Removing from the back keeps the indices of the remaining children valid.
         For I = (Me.Controls.Count - 1) To 0 Step -1
-            Me.Controls.RemoveAt(I)
+            Me.Controls(I).Dispose()
         Next I
     End Sub
 
