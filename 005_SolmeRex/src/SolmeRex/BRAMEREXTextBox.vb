@@ -30,8 +30,10 @@ Public Class PPZTextBox
         End Get
         Set(ByVal Value As Boolean)
             m_Numeric = Value
-            ' Setting either value replaces the current contents with "0".
-            Me.Text = "0"
+            ' Switching to numeric fills an empty box with "0".
+            If Value AndAlso Me.TextLength = 0 Then
+                Me.Text = "0"
+            End If
         End Set
     End Property
 
@@ -41,10 +43,13 @@ Public Class PPZTextBox
                 Dim KeyAscii As Integer = Asc(e.KeyChar)
                 Select Case KeyAscii
                     Case 48 To 57 ' Numbers
-                    ' "-" passes only while the box is empty. The And yields 45 when empty and 0
-                    ' otherwise, so a later "-" falls to Case Else.
-                    Case 45 And Me.TextLength < 1 ' Negative
-                        ' Is OK!
+                    ' "-" passes only while the box is empty or holds just "0".
+                    Case 45 ' Negative
+                        If Me.Text = "0" Then
+                            Me.Text = ""
+                        ElseIf Me.TextLength > 0 Then
+                            e.Handled = True
+                        End If
                     Case Keys.Back
                         ' Deleting the last remaining character leaves "0" instead of an empty
                         ' box.
@@ -61,6 +66,7 @@ Public Class PPZTextBox
             Case False
                 ' Do nothing!
         End Select
+        MyBase.OnKeyPress(e)
     End Sub
 End Class
 End Namespace
