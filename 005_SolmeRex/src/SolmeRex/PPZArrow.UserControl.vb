@@ -49,6 +49,7 @@ Public Class PPZArrow
                 Label2.Visible = True
             End If
             m_Arrow_Dir = Value
+            PPZButton_Resize(Me, System.EventArgs.Empty)
         End Set
     End Property
 
