@@ -202,7 +202,7 @@ Public Class PPZButton
     ''' </summary>
     Private Sub PPZButton_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso m_Enabled Then
 
             RaiseEvent Click(Me, New EventArgs)
         End If
