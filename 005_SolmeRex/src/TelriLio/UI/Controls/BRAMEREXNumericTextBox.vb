@@ -106,11 +106,11 @@ Namespace TelriLio.UI.Controls
 
                 'Yup, the double/integer distinction is an illusion in order to keep things nice and pretty.
                 'Even if we're an integer, the text will cast correctly.
-                Value = System.Convert.ToDouble(Me.Text)
+                Value = System.Convert.ToDouble(Me.Text, System.Globalization.CultureInfo.InvariantCulture)
             End Get
             Set(ByVal value As Double)
                 'Check that the value works in context before setting it. If it doesn't raise an exception.
-                Dim s As String = value.ToString()
+                Dim s As String = value.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
                 If Not ValidateString(s, True) Then
                     Dim msg As String = "The value specified is invalid based on the current number type."
