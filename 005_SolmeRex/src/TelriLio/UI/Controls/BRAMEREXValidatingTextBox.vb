@@ -137,6 +137,8 @@ Namespace TelriLio.UI.Controls
                 If Fire_ValidationFailed() Then
                     'Revert the change.
                     Dim ss As Integer = Me.SelectionStart
+                    ' When the text itself has not changed, there is no earlier text to go back to.
+                    If previous = Text Then previous = String.Empty
                     _previousText = previous
                     ' Setting the text without events keeps the revert from re-entering this
                     ' handler and from raising ValueChanged.
