@@ -219,6 +219,16 @@ Public Class DraftTests
         Assert.Contains("may earn third-down work", texts(0))
         Assert.Contains("Drafted in the third round", texts(1))
         Assert.Contains("INJURY INFO", texts(2))
+        ' A team alone lists its players and its defense, in name order.
+        WhenShown("frmSearch", Sub(f)
+                                   Dim cmb As ComboBox = CType(f, TelriLio.UI.PopupForms.frmSearch).cmbTeam
+                                   cmb.SelectedIndex = cmb.FindStringExact("Iron Ridge Miners")
+                                   ClickButton(f, "btnOK")
+                               End Sub)
+        ClickButton(frm, "btnLookup")
+        Dim rows() As String = CType(frm.dgPlayer.DataSource, DataViewManager).DataSet.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("last_name"))).ToArray()
+        Assert.Equal({"Cobbleton", "Driftwood"}, rows.Take(2).ToArray())
+        Assert.Contains("Miners", rows)
         Leave(frm)
     End Sub
 

@@ -154,6 +154,14 @@ Public Class ReportTests
         Assert.Equal({120.9, 184.8}, Names("SELECT totOverall FROM totals WHERE totLeagueID = 2 AND totPlayerID IN (1066, 1041) ORDER BY totOverall").Select(Function(s) CDbl(s)).ToArray())
         Assert.Equal("This trade will benefit you, however, the point total is drastically in your favor." & vbNewLine & vbNewLine & "This trade is recommended by TelriLio.", FindControl(cmp, "txtTrade").Text)
         Assert.Equal("PASSED", FindControl(cmp, "lblRecStarter").Text)
+        ' Safety Valve's safety and end (33.6, 22.4) for Tackle Box's corner and end (50.1, 37.6): better starters on the line and in the backfield.
+        cmbTeam.SelectedIndex = cmbTeam.FindStringExact("Safety Valve")
+        cmbCompare.SelectedIndex = cmbCompare.FindStringExact("Tackle Box")
+        dgTeam(10, 0) = "True" : dgTeam(11, 0) = "True"
+        dgCompare(10, 0) = "True" : dgCompare(11, 0) = "True"
+        ClickButton(cmp, "btnAnalysis")
+        Assert.Equal({"Lundquist", "Windermere", "Amberton", "Jessop"}, {dgTeam(10, 2), dgTeam(11, 2), dgCompare(10, 2), dgCompare(11, 2)})
+        Assert.Equal("PASSED", FindControl(cmp, "lblRecStarter").Text)
         ClickButton(cmp, "btnReset")
         Assert.Equal(-1, cmbTeam.SelectedIndex)
         Assert.False(FindControl(cmp, "pbAnalysis").Visible)
