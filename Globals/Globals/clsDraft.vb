@@ -190,7 +190,7 @@ Public Class clsDraft
         ' Totals rows are keyed by league, ID and type: "T" for a team defence and "P" for any
         ' other position. For teams the ID is the team ID, because XGetTeamInfo stores it in
         ' PlayerID.
-        If cSQL.R_PlayerExistsInTotals(mcDB, drRank, mlLeague, mtPlayerInfo.PlayerID, CType(CStr(IIf(mtPlayerInfo.Position = "DEF", "T", "P")), String)) Then
+        If cSQL.R_PlayerExistsInTotals(mcDB, drRank, mlLeague, mtPlayerInfo.PlayerID, CStr(IIf(mtPlayerInfo.Position = "DEF", "T", "P"))) Then
             If drRank.HasRows Then
                 ' An existing totals row is left as it is, so ranking the same player twice keeps
                 ' the first total until that row is removed. Item is read without a Read call, so
@@ -201,7 +201,7 @@ Public Class clsDraft
                     If drRank.IsClosed = False Then drRank.Close()
                     ' Points are stored divided by 100, so a Points value of 1534 is saved as
                     ' 15.34.
-                    cSQL.A_PlayerTotals(mcDB, mlLeague, mtPlayerInfo.PlayerID, mtPlayerInfo.TeamID, (mtPlayerInfo.Points / 100), CType(CStr(IIf(mtPlayerInfo.Position = "DEF", "T", "P")), String))
+                    cSQL.A_PlayerTotals(mcDB, mlLeague, mtPlayerInfo.PlayerID, mtPlayerInfo.TeamID, (mtPlayerInfo.Points / 100), CStr(IIf(mtPlayerInfo.Position = "DEF", "T", "P")))
                 End If
             End If
         End If
