@@ -343,14 +343,14 @@ studBallerStop:
     End Sub
 
     ''' <summary>
-    ''' Runs even when no draft was started, writing the current mlNextTeam and rounds to the league
-    ''' row.
+    ''' Writes the current mlNextTeam and rounds to the league row only while a live draft runs,
+    ''' so a paused draft keeps its resume state and a mock leaves it alone.
     ''' </summary>
     Private Sub frmDraft_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Closed
         Dim clsSQL As New clsSQL
 
         clsSQL.U_League(cDatabase, "leaInDraft = 'N'", mlLeagueID)
-        StopDraft()
+        If mbInDraft Then StopDraft()
         mbMockDraft = False
     End Sub
 
@@ -589,10 +589,11 @@ studBallerExit:
     ''' passes and the count becomes 4; the next running back is refused.
     ''' </summary>
     Private Function TotalPosition(ByVal sPosition As String) As Boolean
-        ' Overall caps apply only when the flag is "T". They block only when the team's count is
-        ' already above the cap, they never add to the counts, and a cap of 0 means none.
-        If clsTotal.TotalOffFlag = "T" Then
-            If arrTotal(mlNextTeam).OffTotal > clsTotal.OffTotal And clsTotal.OffTotal <> 0 Then
+        ' Overall caps apply only when the flag is "T", each to the picks of its own side. They
+        ' block when the team's count has already reached the cap, they never add to the counts,
+        ' and a cap of 0 means none.
+        If clsTotal.TotalOffFlag = "T" And GetPlayerIndex(sPosition) < 5 Then
+            If arrTotal(mlNextTeam).OffTotal >= clsTotal.OffTotal And clsTotal.OffTotal <> 0 Then
                 PPZMessageBox.Show("Only allowed to draft " & clsTotal.OffTotal & IIf(clsTotal.OffTotal > 1, " offensive players.", " offensive player."))
                 TotalPosition = False
                 Exit Function
@@ -601,8 +602,8 @@ studBallerExit:
             End If
         End If
 
-        If clsTotal.TotalDefFlag = "T" Then
-            If (arrTotal(mlNextTeam).DefTotal > clsTotal.DefTotal) And (clsTotal.DefTotal <> 0) Then
+        If clsTotal.TotalDefFlag = "T" And GetPlayerIndex(sPosition) >= 5 Then
+            If (arrTotal(mlNextTeam).DefTotal >= clsTotal.DefTotal) And (clsTotal.DefTotal <> 0) Then
                 PPZMessageBox.Show("Only allowed to draft " & clsTotal.DefTotal & IIf(clsTotal.DefTotal > 1, " defensive players.", " defensive player."))
                 TotalPosition = False
                 Exit Function
@@ -1138,7 +1139,8 @@ studBallerExit:
 
     ''' <summary>
     ''' Saves leaRoundsComp = total − remaining rounds, e.g. 15 − 9 = 6, along with the team on the
-    ''' clock, for SetFirstNode to read back. leaDraftSequence is not written here.
+    ''' clock, for SetFirstNode to read back. leaDraftSequence is not written here, and a mock
+    ''' writes nothing, so the live draft's state stays.
     ''' </summary>
     Public Sub StopDraft()
         Dim clsSQL As New clsSQL
@@ -1146,7 +1148,9 @@ studBallerExit:
 
         sSQL = "leaInDraft = 'N', leaRoundsComp = " & CStr(mlTotalRounds - mlNumRounds) & ", leaDraftPosition = " & CStr(mlNextTeam)
 
-        If Not clsSQL.U_League(cDatabase, sSQL, mlLeagueID) Then PPZMessageBox.Show("Error in stopping draft")
+        If Not mbMockDraft Then
+            If Not clsSQL.U_League(cDatabase, sSQL, mlLeagueID) Then PPZMessageBox.Show("Error in stopping draft")
+        End If
         lblTime.Visible = False
         lblTeam.Visible = False
         mbInDraft = False
@@ -1218,6 +1222,16 @@ studBallerStop:
     ''' width 0.
     ''' </summary>
     Private Sub SetupPlayerGrid()
+        ' The old button columns' mouse handlers are removed with their columns, so that a click
+        ' runs only the new columns' buttons.
+        For Each oldTs As DataGridTableStyle In dgPlayer.TableStyles
+            For Each oldCol As DataGridColumnStyle In oldTs.GridColumnStyles
+                If TypeOf oldCol Is DataGridButton.DataGridButtonColumn Then
+                    RemoveHandler dgPlayer.MouseDown, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseDown
+                    RemoveHandler dgPlayer.MouseUp, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseUp
+                End If
+            Next
+        Next
         dgPlayer.TableStyles.Clear()
         Dim oColStyle As DataGridButton.DataGridButtonColumn
         Dim oTextStyle As DataGridTextBoxColumn
@@ -1389,12 +1403,22 @@ studBallerStop:
         Dim clsSQL As New clsSQL
         Dim lLBTotal As Long
         Dim lOffTotal As Long
+        ' DE and DT, and S and CB, come as separate rows that add up to one limit.
+        Dim lDLTotal As Long
+        Dim lDBTotal As Long
         Dim lTeamID As Long
         Dim oReader As OleDb.OleDbDataReader
 
         If clsSQL.R_PositionTotalsForTeam(cDatabase, oReader, mlLeagueID) Then
             If oReader.HasRows Then
                 Do
+                    ' Rows come ordered by team, so the running totals start again with each team.
+                    If oReader("dftTeamID") <> lTeamID Then
+                        lOffTotal = 0
+                        lLBTotal = 0
+                        lDLTotal = 0
+                        lDBTotal = 0
+                    End If
                     lTeamID = oReader("dftTeamID")
 
                     If lTeamID > UBound(arrTotal) Then Continue Do
@@ -1419,10 +1443,12 @@ studBallerStop:
                             arrTotal(lTeamID).TotalLB = oReader("player_count")
                             lLBTotal = lLBTotal + oReader("player_count")
                         Case "DE", "DT"
-                            arrTotal(lTeamID).TotalDL = oReader("player_count")
+                            lDLTotal = lDLTotal + oReader("player_count")
+                            arrTotal(lTeamID).TotalDL = lDLTotal
                             lLBTotal = lLBTotal + oReader("player_count")
                         Case "S", "CB"
-                            arrTotal(lTeamID).TotalDB = oReader("player_count")
+                            lDBTotal = lDBTotal + oReader("player_count")
+                            arrTotal(lTeamID).TotalDB = lDBTotal
                             lLBTotal = lLBTotal + oReader("player_count")
                         Case "DEF"
                             arrTotal(lTeamID).TotalDEF = oReader("player_count")

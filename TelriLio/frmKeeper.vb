@@ -445,6 +445,16 @@ Friend Class frmKeeper
         Dim gcPlayer As DataGridTextBoxColumn
         Dim gcButton As DataGridButton.DataGridButtonColumn
 
+        ' The old button columns' mouse handlers are removed with their columns, so that a click
+        ' runs only the new columns' buttons.
+        For Each oldTs As DataGridTableStyle In dgAvail.TableStyles
+            For Each oldCol As DataGridColumnStyle In oldTs.GridColumnStyles
+                If TypeOf oldCol Is DataGridButton.DataGridButtonColumn Then
+                    RemoveHandler dgAvail.MouseDown, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseDown
+                    RemoveHandler dgAvail.MouseUp, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseUp
+                End If
+            Next
+        Next
         dgAvail.TableStyles.Clear()
         ts.MappingName = dgAvail.DataMember
 

@@ -778,7 +778,9 @@ cleanup:
         wb.Navigate2(PPZApplication.DefaultHTMLPage)
 
         ' Closed only after the league flag has been read.
-        If oRead.IsClosed = False Then oRead.Close()
+        If Not oRead Is Nothing Then
+            If oRead.IsClosed = False Then oRead.Close()
+        End If
         oRead = Nothing
 
         oLeague = Nothing

@@ -285,6 +285,9 @@ Friend Class frmScoreSetup
                 ndeCategory.SelectedImageIndex = 0
                 ndePosition.Nodes.Add(ndeCategory)
                 sCategory = rdoCreate.Item("scrCategory")
+                ' Cleared so that a type with the same name as the previous category's last type
+                ' still gets its own node here.
+                sTier = ""
             End If
             If rdoCreate.Item("scrType") <> sTier Then
                 ndeType = New TreeNode
@@ -799,6 +802,16 @@ SkipOut2:
     Private Sub SetupGrid()
         'this procedure sets up columns names for the datagrid...it also
         'hides a number of unwanted columns...
+        ' The old button columns' mouse handlers are removed with their columns, so that a click
+        ' runs only the new columns' buttons.
+        For Each oldTs As DataGridTableStyle In dg.TableStyles
+            For Each oldCol As DataGridColumnStyle In oldTs.GridColumnStyles
+                If TypeOf oldCol Is DataGridButton.DataGridButtonColumn Then
+                    RemoveHandler dg.MouseDown, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseDown
+                    RemoveHandler dg.MouseUp, AddressOf CType(oldCol, DataGridButton.DataGridButtonColumn).HandleMouseUp
+                End If
+            Next
+        Next
         dg.TableStyles.Clear()
         Dim buttonColumn As DataGridButton.DataGridButtonColumn
         Dim textColumn As DataGridTextBoxColumn
@@ -945,9 +958,8 @@ SkipOut2:
     ''' </summary>
     Private Sub DeleteButtonClick(ByVal sender As Object, ByVal e As DataGridButton.DataGridCellButtonClickEventArgs)
         Dim clsDeleted As Globals.clsSQL
-        'it appears that deletion calls this part of the sub twice,so then we have to trap it
-        'for that and since there is no real tested way to figure out when such an anomallity
-        'will happen, we must use a bool and reset that bool with the click event of the grid
+        'the bool keeps one click to one delete: a delete sets it and the click event of the
+        'grid resets it
         If mbAlreadyDeleted Then Exit Sub
 
         Try

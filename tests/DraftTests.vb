@@ -86,6 +86,8 @@ Public Class DraftTests
         ClickButton(frm, "btnStartDraft")
         Assert.Equal("START DRAFT", frm.btnStartDraft.Caption)
         Assert.Equal(4, CInt(Scalar("SELECT leaDraftPosition FROM league WHERE leaLeagueID = 1")))
+        ' Leaving the paused draft's screen, opening it and leaving it again keeps its place.
+        frm = Reopened(Reopened(frm))
         WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
         ClickButton(frm, "btnStartDraft")
         Assert.Equal("END ZONE EXPRESS", frm.lblTeam.Text.ToUpper)
@@ -101,6 +103,13 @@ Public Class DraftTests
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftDrafted = 'K'")))
         Leave(frm)
     End Sub
+
+    ''' <summary>Leaves the draft screen and opens it again, as the menu does.</summary>
+    Private Function Reopened(ByVal frm As TelriLio.frmDraft) As TelriLio.frmDraft
+        Dim parent As TelriLio.frmParent = CType(frm.ParentForm, TelriLio.frmParent)
+        TelriLio.modGlobal.GetForm(parent, "frmDraft")
+        Return CType(parent.frmCurrent, TelriLio.frmDraft)
+    End Function
 
     Private Function StartedDraft(Optional ByVal bKeeper As Boolean = True) As TelriLio.frmDraft
         Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
@@ -132,6 +141,58 @@ Public Class DraftTests
         Assert.Equal("Only allowed to draft 2 quarterbacks.", shown(0))
         Assert.Equal("BLITZ BRIGADE", frm.lblTeam.Text.ToUpper)
         Assert.Equal(2, Picks(3))
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub OverallCapsCountEachTeamsOwnPicksAfterResumeAndStopOnlyTheirOwnSide()
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("DEMO")
+        TelriLio.modGlobal.cDatabase.Delete("DELETE FROM draft WHERE dftLeagueID = 1")
+        TelriLio.modGlobal.cDatabase.Update("UPDATE league SET leaTotalOffFlag = 'T', leaOffTotal = 2 WHERE leaLeagueID = 1")
+        frm = Reopened(frm)
+        Dim shown As New List(Of String)
+        For i As Integer = 1 To 8
+            If i = 1 Or i = 3 Then
+                ' The draft stops after two picks and resumes: each team's own count is read back.
+                If i = 3 Then ClickButton(frm, "btnStartDraft")
+                WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
+                ClickButton(frm, "btnStartDraft")
+            End If
+            AnswerMessage("OK", shown)
+            Pick(frm, 1)
+            ClearAnswers()
+        Next
+        Assert.Empty(shown)
+        Assert.Equal(8, CInt(Scalar("SELECT COUNT(*) FROM draft WHERE dftLeagueID = 1 AND dftDrafted = 'D'")))
+        ' Round 3: the Blitz Brigade holds two offensive players, the cap, but may take a defense.
+        AnswerMessage("OK", shown)
+        Pick(frm, 1)
+        AnswerMessage("OK", shown)
+        Pick(frm, 5)
+        ClearAnswers()
+        Assert.Equal("Only allowed to draft 2 offensive players.", shown.Single())
+        Assert.Equal(3, Picks(3))
+        Leave(frm)
+    End Sub
+
+    <Fact>
+    Public Sub ResumedDraftCountsEndsAndTacklesTogetherAsDefensiveLinemen()
+        Dim frm As TelriLio.frmDraft = PreppedDraftScreen("IDP")
+        ' The draft stopped with the Red Zone Rovers up, holding a DE and a DT: the two linemen
+        ' IDP allows.
+        TelriLio.modGlobal.cDatabase.Insert("INSERT INTO draft (dftLeagueID, dftTeamID, dftPlayerID, dftRound, dftType, dftMock, dftDrafted) VALUES (2, 8, 1008, 1, 'P', 'N', 'D')")
+        TelriLio.modGlobal.cDatabase.Insert("INSERT INTO draft (dftLeagueID, dftTeamID, dftPlayerID, dftRound, dftType, dftMock, dftDrafted) VALUES (2, 8, 1009, 2, 'P', 'N', 'D')")
+        TelriLio.modGlobal.cDatabase.Update("UPDATE league SET leaRoundsComp = 2, leaDraftPosition = 8 WHERE leaLeagueID = 2")
+        frm = Reopened(frm)
+        WhenShown("frmOrder", Sub(f) ClickButton(f, "btnOK"))
+        ClickButton(frm, "btnStartDraft")
+        Assert.Equal("RED ZONE ROVERS", frm.lblTeam.Text.ToUpper)
+        Dim shown As New List(Of String)
+        AnswerMessage("OK", shown)
+        ClickTab(frm.tsIndividual, 5)
+        ClickCell(frm.dgPlayer, 0, 6)
+        Assert.Equal("Only allowed to draft 2 defensive linemen.", shown.Single())
+        Assert.Equal(2, Picks(8))
         Leave(frm)
     End Sub
 
@@ -320,8 +381,11 @@ Public Class DraftTests
         Assert.Equal("1,2", KeeperRounds(3))
 
         frm.dgAvail(1, 3) = 5
+        Dim lChanges As Long = Changes()
         ClickCell(frm.dgAvail, 1, 7)
         Assert.Equal("1,5", KeeperRounds(3))
+        ' One click writes once, however often the grid was built before.
+        Assert.Equal(lChanges + 1, Changes())
         ' A round the team already fills is refused.
         frm.dgAvail(0, 3) = 5
         ClickCell(frm.dgAvail, 0, 7)

@@ -279,6 +279,13 @@ Public Class LeagueTests
         Assert.Equal(3L, XTiers("TERUY"))
         Assert.Equal(1, nde.ImageIndex)
 
+        ' UPDATE replaces the row's tier once: one delete and one insert.
+        frmS.dg(2, 2) = 4
+        Dim lChanges As Long = Changes()
+        XClickCell(frmS.dg, 2, 4, MouseButtons.Left)
+        Assert.Equal(4L, Scalar("SELECT sctPoints FROM ScoreTier WHERE sctLeagueID = 1 AND sctCode = 'TERUY' AND sctStart = 150"))
+        Assert.Equal(lChanges + 2, Changes())
+
         ' The DELETE button of the first row, then the context menu's delete on the row clicked
         ' with the right button.
         XClickCell(frmS.dg, 0, 5, MouseButtons.Left)

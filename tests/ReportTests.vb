@@ -220,6 +220,13 @@ Public Class ReportTests
         Assert.Equal(If(a.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1, 48, 0) + If(a.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer1, 31, 0), CInt(a.Player1Score))
         Assert.Equal(If(a.Last3Weeks = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2, 48, 0) + If(a.AgainstOpponent = clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2, 31, 0), CInt(a.Player2Score))
         Assert.Equal(Winner(CDec(a.Player1Score), a.Player2Score), a.Starter)
+
+        ' Receivers' fumbles count by the receivers' rule: with tight ends' fumbles at -10, 1018
+        ' (33.5 points and a fumble in his last three games) still trails 1029 (40.1).
+        TelriLio.modGlobal.cDatabase.Update("UPDATE ScoreFlat SET scfPoints = -10 WHERE scfLeagueID = 2 AND scfCode = 'TEFUM'")
+        a = New clsAnalyzeStarters
+        Assert.True(a.AnalyzeStarters(TelriLio.modGlobal.cDatabase, 2, 2, 1018, "WR", 3, 1029, "WR"))
+        Assert.Equal(clsAnalyzeStarters.StarterAnalysisResult.sarPlayer2, a.Last3Weeks)
     End Sub
 
     ''' <summary>A back's points by league IDP's rules (a tenth a yard, six a touchdown) over his games.</summary>

@@ -39,6 +39,11 @@ Friend Module TestSupport
         Return ds.Tables(0).Rows(0)(0)
     End Function
 
+    ''' <summary>The rows the program's connection has written so far.</summary>
+    Public Function Changes() As Long
+        Return CLng(Scalar("SELECT total_changes()"))
+    End Function
+
     ''' <summary>The main window with its current screen, as Sub Main opens it after the splash.</summary>
     Public Function OpenParent() As TelriLio.frmParent
         Dim frm As New TelriLio.frmParent

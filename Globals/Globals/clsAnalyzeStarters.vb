@@ -38,7 +38,7 @@ Public Class clsAnalyzeStarters
 	Private Const SCT_WRRushTDs As String = "WRRUTD"
 	Private Const SCT_WRRecYards As String = "WRREY"
 	Private Const SCT_WRRecTDs As String = "WRRETD"
-	Private Const SCT_WRFumbles As String = "TEFUM"
+	Private Const SCT_WRFumbles As String = "WRFUM"
 
 	Private Const SCT_TERushYards As String = "TERUY"
 	Private Const SCT_TERushTDs As String = "TERUTD"
@@ -350,7 +350,7 @@ EXIT_FUNCTION:
 					ldPlayerScore = ldPlayerScore + rs2.Item("STAT_SCORE")
 					If Not (rs2.IsClosed) Then rs2.Close()
 					
-					If Not (cSQL.R_ScoreStat(mcDB, rs2, mlLeagueID, "TEFUM", XSumColumn(rs, "FUMBLES"))) Then GoTo EXIT_FUNCTION
+					If Not (cSQL.R_ScoreStat(mcDB, rs2, mlLeagueID, SCT_WRFumbles, XSumColumn(rs, "FUMBLES"))) Then GoTo EXIT_FUNCTION
 					If Not (rs2.HasRows) Then GoTo EXIT_FUNCTION
 					ldPlayerScore = ldPlayerScore - rs2.Item("STAT_SCORE")
 					If Not (rs2.IsClosed) Then rs2.Close()
@@ -621,7 +621,7 @@ EXIT_FUNCTION:
 					ldPlayerScore = ldPlayerScore + rs2.Item("STAT_SCORE")
 					If Not (rs2.IsClosed) Then rs2.Close()
 					
-					If Not (cSQL.R_ScoreStat(mcDB, rs2, mlLeagueID, "TEFUM", XSumColumn(rs, "FUMBLES"))) Then GoTo EXIT_FUNCTION
+					If Not (cSQL.R_ScoreStat(mcDB, rs2, mlLeagueID, SCT_WRFumbles, XSumColumn(rs, "FUMBLES"))) Then GoTo EXIT_FUNCTION
 					If Not (rs2.HasRows) Then GoTo EXIT_FUNCTION
 					ldPlayerScore = ldPlayerScore - rs2.Item("STAT_SCORE")
 					If Not (rs2.IsClosed) Then rs2.Close()
